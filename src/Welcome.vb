@@ -255,11 +255,11 @@ Public Class Welcome
 
 
         If cmbProgrammerRegion.SelectedIndex = 0 Then
-            cmbApplicationLanguage.DataSource = Language_Asia
+            cmbApplicationLanguage.DataSource = Array.FindAll(Language_Asia, Function(Name) Name IsNot Nothing)
         ElseIf cmbProgrammerRegion.SelectedIndex = 1 Or cmbProgrammerRegion.SelectedIndex = 2 Then
-            cmbApplicationLanguage.DataSource = Language_Euro
+            cmbApplicationLanguage.DataSource = Array.FindAll(Language_Euro, Function(Name) Name IsNot Nothing)
         Else
-            cmbApplicationLanguage.DataSource = Language_NA
+            cmbApplicationLanguage.DataSource = Array.FindAll(Language_NA, Function(Name) Name IsNot Nothing)
         End If
         ' Text is bound to SelectedApplicationLanguage with OnPropertyChanged, so later picks
         ' write straight back into the settings.

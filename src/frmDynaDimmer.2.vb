@@ -11,7 +11,7 @@ Partial Public Class frmDynaDimmer
     Dim Data(201, 45) As String
     Dim Language(100, 100) As String
     Dim MidNightOffset(256, 4) As String
-    Dim C(76) As Double
+    Dim TimeBlock(76) As Double
     Dim LampTypeError As Boolean = False
 
     '-->> END OF VARIABLE DECLARATION, START BELOW 
@@ -505,43 +505,43 @@ Partial Public Class frmDynaDimmer
 
         MinimumDimLevelPercentage = 10   'per 7 May 2008
 
-        ' C holds 77 weights: zero at both ends, ramps in between, and full level in the middle.
+        ' TimeBlock holds 77 weights: zero at both ends, ramps in between, and full level in the middle.
         For Count As Integer = 0 To 76
-            C(Count) = 1.0
+            TimeBlock(Count) = 1.0
         Next
 
-        C(0) = 0.0
-        C(1) = 0.0
-        C(2) = 0.0
-        C(3) = 0.0
-        C(4) = 0.0
-        C(5) = 0.0
-        C(6) = 0.0
+        TimeBlock(0) = 0.0
+        TimeBlock(1) = 0.0
+        TimeBlock(2) = 0.0
+        TimeBlock(3) = 0.0
+        TimeBlock(4) = 0.0
+        TimeBlock(5) = 0.0
+        TimeBlock(6) = 0.0
 
 
         'calculatie verloop licht (oplopend)
 
 
         For Count As Integer = 7 To 30
-            ' The rising ramp goes from C(7) = 0 to C(30) = 1 along a quarter sine. Example: Count
+            ' The rising ramp goes from TimeBlock(7) = 0 to TimeBlock(30) = 1 along a quarter sine. Example: Count
             ' 18 gives sin(11/23 * pi/2), about 0.68.
-            C(Count) = Math.Sin(((Count - 7) / 23) * (Math.PI / 2))
+            TimeBlock(Count) = Math.Sin(((Count - 7) / 23) * (Math.PI / 2))
         Next
 
         'calculatie verloop licht (aflopend)
 
         For Count As Integer = 47 To 70
-            ' The falling ramp goes from C(47) = 1 to C(70) = cos(pi/2), about 0. Entries 31 to 46
+            ' The falling ramp goes from TimeBlock(47) = 1 to TimeBlock(70) = cos(pi/2), about 0. Entries 31 to 46
             ' keep the 1 set by the first loop.
-            C(Count) = Math.Cos(((Count - 47) / 23) * (Math.PI / 2))
+            TimeBlock(Count) = Math.Cos(((Count - 47) / 23) * (Math.PI / 2))
         Next
 
-        C(71) = 0.0
-        C(72) = 0.0
-        C(73) = 0.0
-        C(74) = 0.0
-        C(75) = 0.0
-        C(76) = 0.0
+        TimeBlock(71) = 0.0
+        TimeBlock(72) = 0.0
+        TimeBlock(73) = 0.0
+        TimeBlock(74) = 0.0
+        TimeBlock(75) = 0.0
+        TimeBlock(76) = 0.0
 
         '-->> check for available Comports
 

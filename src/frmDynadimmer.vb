@@ -52,6 +52,7 @@ Partial Public Class frmDynaDimmer
     Private SelectedProgrammerlanguage As Integer   'Which language has been selected
     Private SelectedApplicationLanguage As Integer  'Which language has been selected
     Private MinimumDimLevelPercentage As Integer
+    Private LampTypeIndex As Integer                'Row of the chosen lamp type in Data
     Private OIndex As Integer                       'Index for the O variable
 #End Region
 
