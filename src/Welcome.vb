@@ -187,6 +187,8 @@ Public Class Welcome
             MsgBox("Please select a valid application language!", vbOKOnly)
             Exit Sub
         End If
+        ' Keeps the choice also where the Text binding does not write back (Mono).
+        My.Settings.SelectedApplicationLanguage = cmbApplicationLanguage.Text
 
         ' Region indexes follow the sorted item order: 0 Asia Pacific, 1 Europe, 2 Europe (V1.3
         ' Compatible), 3 North America. Both Europe entries use the EU files.

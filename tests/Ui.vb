@@ -1,0 +1,114 @@
+''' <summary>
+''' Test helpers: drives the program's forms, answers its message boxes and reads their texts,
+''' and runs a scenario in a process of its own where the program ends itself (End).
+''' </summary>
+Public Module Ui
+
+    ''' <summary>The texts of the message boxes answered so far.</summary>
+    Public ReadOnly Boxes As New List(Of String)
+    ''' <summary>What the next message boxes are answered with.</summary>
+    Public Answer As DialogResult = DialogResult.OK
+    Private Watcher As Timer
+
+    ''' <summary>The folder of the build, where the program's data files lie.</summary>
+    Public ReadOnly Property BuildFolder As String
+        Get
+            Return Path.GetDirectoryName(GetType(Ui).Assembly.Location)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' A child process runs one scenario: "DynaDimmer.Tests.exe Class.Method". Every message box
+    ''' text is written to standard output as "BOX:text".
+    ''' </summary>
+    Public Function Main(ByVal Args As String()) As Integer
+        WatchBoxes()
+        AddHandler BoxShown, Sub(Text) Console.WriteLine("BOX:" & Text)
+        Dim Dot As Integer = Args(0).LastIndexOf(".")
+        GetType(Ui).Assembly.GetType("DynaDimmer.Tests." & Args(0).Substring(0, Dot)).GetMethod(Args(0).Substring(Dot + 1)).Invoke(Nothing, Nothing)
+        Console.WriteLine("DONE")
+        Return 0
+    End Function
+
+    Public Event BoxShown(ByVal Text As String)
+
+    ''' <summary>Starts answering message boxes on this thread.</summary>
+    Public Sub WatchBoxes()
+        Boxes.Clear()
+        Answer = DialogResult.OK
+        If Watcher Is Nothing Then
+            Watcher = New Timer With {.Interval = 50}
+            AddHandler Watcher.Tick, AddressOf CloseBoxes
+        End If
+        Watcher.Start()
+    End Sub
+
+    Private Sub CloseBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each Box As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
+            If Box.GetType().Name = "MessageBoxForm" AndAlso Box.Visible Then
+                Dim Text As String = Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box)
+                Boxes.Add(Text)
+                RaiseEvent BoxShown(Text)
+                Box.DialogResult = Answer
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Runs the message loop for a while, so timers tick.</summary>
+    Public Sub Pump(ByVal Milliseconds As Integer)
+        Dim Until As Date = Now.AddMilliseconds(Milliseconds)
+        While Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>A main screen as the program opens it, in the build folder.</summary>
+    Public Function NewMain(ByVal Region As Integer, Optional ByVal Language As String = "English") As frmDynaDimmer
+        Directory.SetCurrentDirectory(BuildFolder)
+        Global.DynaDimmer.My.MySettings.Default.SelectedRegion = Region
+        Global.DynaDimmer.My.MySettings.Default.SelectedApplicationLanguage = Language
+        Global.DynaDimmer.My.MySettings.Default.SelectedProgrammerLanguage = Language
+        Global.DynaDimmer.My.MySettings.Default.SelectedApplicationOffset = ""
+        WatchBoxes()
+        Dim Main As New frmDynaDimmer
+        Main.Show()
+        Pump(100)
+        Return Main
+    End Function
+
+    ''' <summary>Calls a member of the form that the program keeps private.</summary>
+    Public Function Call_(ByVal Target As Object, ByVal Name As String, ParamArray Args As Object()) As Object
+        Return Target.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(Target, Args)
+    End Function
+
+    ''' <summary>Reads a field of the form that the program keeps private.</summary>
+    Public Function Field(ByVal Target As Object, ByVal Name As String) As Object
+        Return Target.GetType().GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Target)
+    End Function
+
+    ''' <summary>
+    ''' Runs Class.Method in a process of its own, in Folder (the build folder unless given), and
+    ''' gives back what it wrote.
+    ''' </summary>
+    Public Function Child(ByVal Scenario As String, Optional ByVal Folder As String = Nothing) As String
+        Folder = If(Folder, BuildFolder)
+        Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(Folder, "DynaDimmer.Tests.exe") & """ " & Scenario) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Folder}
+        Using Proc As Process = Process.Start(Info)
+            Dim Output As String = Proc.StandardOutput.ReadToEnd()
+            Proc.WaitForExit()
+            Return Output
+        End Using
+    End Function
+
+    ''' <summary>A copy of the build folder, for a scenario that changes the data files.</summary>
+    Public Function CopyOfBuild() As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "dynadimmer-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Folder)
+        For Each F As String In Directory.GetFiles(BuildFolder)
+            File.Copy(F, Path.Combine(Folder, Path.GetFileName(F)))
+        Next
+        Return Folder
+    End Function
+End Module
