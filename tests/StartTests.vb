@@ -37,6 +37,71 @@ Public Class StartTests
         Assert.DoesNotContain("BOX:", Output)
     End Sub
 
+    ''' <summary>The start screen of a region, OK and then Cancel: run in a process of its own.</summary>
+    Public Shared Sub OkAndCancel(ByVal Region As String)
+        Settings.SelectedRegion = CInt(Region)
+        Dim Start As New Welcome
+        Start.Show()
+        Pump(200)
+        Start.OK.PerformClick()
+        Pump(200)
+        Start.Cancel.PerformClick()
+        Pump(200)
+        Console.WriteLine("FORMS:" & Application.OpenForms.Count)
+    End Sub
+
+    ''' <summary>The main screen of a region: run in a process of its own.</summary>
+    Public Shared Sub OpenMainScreen(ByVal Region As String)
+        Settings.SelectedRegion = CInt(Region)
+        Dim Main As New frmDynaDimmer
+        Console.WriteLine("LAMPS:" & Main.cmbLampType.Items.Count)
+    End Sub
+
+    ''' <summary>A copy of the program's folder with one data file changed by Change.</summary>
+    Private Shared Function FolderWith(ByVal FileName As String, ByVal Change As Func(Of String, String)) As String
+        Dim Folder As String = CopyOfBuild()
+        Dim Target As String = Path.Combine(Folder, FileName)
+        If Change Is Nothing Then File.Delete(Target) Else File.WriteAllText(Target, Change(File.ReadAllText(Target)))
+        Return Folder
+    End Function
+
+    <Fact>
+    Public Sub ALanguageFileWhoseChecksumDoesNotMatchStopsTheProgram()
+        Dim Output As String = Child("StartTests.OkAndCancel", FolderWith("DynadimmerLanguageFile_NA.txt", Function(Text) Text.Replace("Browse", "Brows3")), "3")
+        Assert.Equal("BOX:NA Language file error, application stopped." & vbLf, Output)
+    End Sub
+
+    <Fact>
+    Public Sub AMissingLanguageFileLeavesTheLanguageEmptyAndCancelEndsTheProgram()
+        Dim Output As String = Child("StartTests.OkAndCancel", FolderWith("DynadimmerLanguageFile_AP.txt", Nothing), "0")
+        Assert.Equal("BOX:Aisa Pacific language file not exist!" & vbLf & "BOX:Please select a valid application language!" & vbLf & "FORMS:0" & vbLf & "DONE" & vbLf, Output)
+    End Sub
+
+    <Fact>
+    Public Sub OkStopsWhenTheRegionsDataFileIsMissing()
+        Dim Output As String = Child("StartTests.OkAndCancel", FolderWith("DynadimmerDataFile_NA.txt", Nothing), "3")
+        Assert.Equal("BOX:NA data file not exists!" & vbLf, Output)
+    End Sub
+
+    <Fact>
+    Public Sub TheMainScreenStopsOnADataFileWhoseChecksumDoesNotMatch()
+        Dim Output As String = Child("StartTests.OpenMainScreen", FolderWith("DynadimmerDataFile_EU_v1.3.txt", Function(Text) Text.Replace("SON-T 100W", "SON-T 101W")), "2")
+        Assert.Equal("BOX:Data file error, application stopped." & vbLf, Output)
+    End Sub
+
+    <Fact>
+    Public Sub NorthAmericaShowsTwelveHourTimesItsLampTypeAndLocationRowFive()
+        Dim Main As frmDynaDimmer = NewMain(3)
+        Assert.Equal("3:00 PM", Main.txtStartTijd1.Text)
+        Assert.Equal("11 pm", Main.lblGL23.Text)
+        Assert.Equal("LEDINTA0700C210DNM", Main.cmbLampType.Text)
+        Assert.Equal("Chicago (IL)", Main.cmbMidnightOffset.Text)
+        Main.trbTijd1.Value = 37
+        Call_(Main, "trbTijd1_Scroll", Main.trbTijd1, EventArgs.Empty)
+        Assert.Equal("12:15 AM", Main.txtStopTijd1.Text)
+        Main.Close()
+    End Sub
+
     <Fact>
     Public Sub MainScreenListsLampTypesAndLocationsInTheChosenLanguage()
         Dim Main As frmDynaDimmer = NewMain(1)

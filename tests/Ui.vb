@@ -25,7 +25,8 @@ Public Module Ui
         WatchBoxes()
         AddHandler BoxShown, Sub(Text) Console.WriteLine("BOX:" & Text)
         Dim Dot As Integer = Args(0).LastIndexOf(".")
-        GetType(Ui).Assembly.GetType("DynaDimmer.Tests." & Args(0).Substring(0, Dot)).GetMethod(Args(0).Substring(Dot + 1)).Invoke(Nothing, Nothing)
+        Dim Scenario As Reflection.MethodInfo = GetType(Ui).Assembly.GetType("DynaDimmer.Tests." & Args(0).Substring(0, Dot)).GetMethod(Args(0).Substring(Dot + 1))
+        Scenario.Invoke(Nothing, If(Scenario.GetParameters().Length = 0, Nothing, New Object() {Args(1)}))
         Console.WriteLine("DONE")
         Return 0
     End Function
@@ -91,9 +92,9 @@ Public Module Ui
     ''' Runs Class.Method in a process of its own, in Folder (the build folder unless given), and
     ''' gives back what it wrote.
     ''' </summary>
-    Public Function Child(ByVal Scenario As String, Optional ByVal Folder As String = Nothing) As String
+    Public Function Child(ByVal Scenario As String, Optional ByVal Folder As String = Nothing, Optional ByVal Argument As String = "") As String
         Folder = If(Folder, BuildFolder)
-        Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(Folder, "DynaDimmer.Tests.exe") & """ " & Scenario) With {
+        Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(Folder, "DynaDimmer.Tests.exe") & """ " & Scenario & " " & Argument) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Folder}
         Using Proc As Process = Process.Start(Info)
             Dim Output As String = Proc.StandardOutput.ReadToEnd()
