@@ -22,7 +22,7 @@ Public Class StartTests
         For Each Open As Form In Application.OpenForms
             Console.WriteLine("FORM:" & Open.Name & ":" & Open.Visible)
         Next
-        Dim Main As frmDynaDimmer = Application.OpenForms("frmDynaDimmer")
+        Dim Main As frmDynaDimmer = Opened(Of frmDynaDimmer)()
         Console.WriteLine("SAVE:" & Main.cmdSave.Text)
     End Sub
 
@@ -35,6 +35,34 @@ Public Class StartTests
         Assert.DoesNotContain("FORM:Welcome", Output)
         Assert.Contains("SAVE:Opslaan", Output)
         Assert.DoesNotContain("BOX:", Output)
+    End Sub
+
+    ''' <summary>Start screen, OK, then Setup on the main screen, Yes and OK: in a process of its own.</summary>
+    Public Shared Sub SetupAndBack()
+        Settings.SelectedRegion = 1
+        Settings.SelectedApplicationLanguage = "English"
+        Dim Start As New Welcome
+        Start.Show()
+        Pump(200)
+        Start.OK.PerformClick()
+        Pump(200)
+        Dim Main As frmDynaDimmer = Opened(Of frmDynaDimmer)()
+        Answer = DialogResult.Yes
+        Main.SetUpButton.PerformClick()
+        Pump(300)
+        Console.WriteLine("CLOSED:" & Main.IsDisposed)
+        Dim Again As Welcome = Opened(Of Welcome)()
+        Console.WriteLine("START:" & Again.Visible)
+        Again.OK.PerformClick()
+        Pump(300)
+        Dim Fresh As frmDynaDimmer = Opened(Of frmDynaDimmer)()
+        Console.WriteLine("FRESH:" & (Fresh IsNot Main) & ":" & Fresh.Visible & ":" & Application.OpenForms.Count)
+    End Sub
+
+    <Fact>
+    Public Sub SetupAsksThenOpensTheStartScreenAgainAndClosesTheMainScreen()
+        Dim Output As String = Child("StartTests.SetupAndBack")
+        Assert.Equal("BOX:Go back to the start screen?" & vbLf & "CLOSED:True" & vbLf & "START:True" & vbLf & "FRESH:True:True:1" & vbLf & "DONE" & vbLf, Output)
     End Sub
 
     ''' <summary>The start screen of a region, OK and then Cancel: run in a process of its own.</summary>

@@ -78,6 +78,11 @@ Public Module Ui
         Return Main
     End Function
 
+    ''' <summary>The open form of this kind, Nothing when there is none.</summary>
+    Public Function Opened(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
+    End Function
+
     ''' <summary>Calls a member of the form that the program keeps private.</summary>
     Public Function Call_(ByVal Target As Object, ByVal Name As String, ParamArray Args As Object()) As Object
         Return Target.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(Target, Args)

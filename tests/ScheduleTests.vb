@@ -1,0 +1,172 @@
+''' <summary>J3 to J7 and J16: the main screen's jobs that need no device.</summary>
+Public Class ScheduleTests
+    Implements IDisposable
+
+    Private ReadOnly Main As frmDynaDimmer = NewMain(1)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Main.Close()
+    End Sub
+
+    ''' <summary>Moves a track bar as the user does: its value, then its Scroll event.</summary>
+    Private Shared Sub Slide(ByVal Bar As TrackBar, ByVal Value As Integer)
+        Bar.Value = Value
+        Call_(Bar, "OnScroll", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Types one key into a text box; gives back whether the box refused it.</summary>
+    Private Shared Function Refused(ByVal Box As TextBox, ByVal Key As Char) As Boolean
+        Dim Press As New KeyPressEventArgs(Key)
+        Call_(Box, "OnKeyPress", Press)
+        Return Press.Handled
+    End Function
+
+    ''' <summary>Browse: the user types the file's name into the dialog and presses Open.</summary>
+    Private Shared Sub Load(ByVal Screen As frmDynaDimmer, ByVal FileName As String)
+        Dim Picker As New Timer With {.Interval = 100}
+        AddHandler Picker.Tick, Sub()
+                                    Dim Dialog As Form = DialogPart(Screen.ofdSelectFile, "form")
+                                    If Dialog Is Nothing OrElse Not Dialog.Visible Then Exit Sub
+                                    Picker.Stop()
+                                    DirectCast(DialogPart(Screen.ofdSelectFile, "fileNameComboBox"), ComboBox).Text = Path.GetFullPath(FileName)
+                                    DirectCast(DialogPart(Screen.ofdSelectFile, "openSaveButton"), Button).PerformClick()
+                                End Sub
+        Picker.Start()
+        Screen.cmdBrowse.PerformClick()
+        Pump(200)
+    End Sub
+
+    Private Shared Function DialogPart(ByVal Dialog As FileDialog, ByVal Name As String) As Object
+        Return GetType(FileDialog).GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialog)
+    End Function
+
+    ''' <summary>The schedule of the saving example: 20:00 to 04:00 at 50 %.</summary>
+    Private Sub SetExampleSchedule()
+        Main.cmbLampType.SelectedItem = "SON-T 70W"
+        Slide(Main.trbTijd4, 60)
+        Slide(Main.trbTijd3, 52)
+        Slide(Main.trbTijd2, 36)
+        Slide(Main.trbTijd1, 20)
+        Slide(Main.trbNiveau2, 10)
+        Slide(Main.trbNiveau3, 10)
+    End Sub
+
+    Private Function SavedFile(ByVal Name As String) As String
+        Return "C:\DynadimmerDimmingShapes\" & Name & ".dta"
+    End Function
+
+    <Fact>
+    Public Sub EditingTheScheduleMovesLevelsTimesLabelsAndGraph()
+        Main.cmbLampType.SelectedItem = "SON-T 70W"
+        Slide(Main.trbNiveau1, 11)
+        Assert.Equal("55", Main.txtPercentage1.Text)
+        Slide(Main.trbTijd1, 22)
+        Assert.Equal("20:30", Main.txtStopTijd1.Text)
+        Assert.Equal("20:30", Main.txtStartTijd2.Text)
+        Assert.Equal(CInt(Main.pnlOmtrek.Width * 22 / 76), Main.pnlDim1.Width)
+        Assert.Equal(Main.pnlOmtrek.Height - Main.pnlOmtrek.Height * 55 \ 100, Main.pnlDim1.Height)
+    End Sub
+
+    <Fact>
+    Public Sub ALevelAtOrBelowTheLampsMinimumIsRaisedToIt()
+        Main.cmbLampType.SelectedItem = "SON-T 70W"
+        Slide(Main.trbNiveau1, 6)
+        Assert.Equal(6, Main.trbNiveau1.Value)
+        Slide(Main.trbNiveau1, 1)
+        Assert.Equal(6, Main.trbNiveau1.Value)
+        Assert.Equal("30", Main.txtPercentage1.Text)
+        Main.cmbLampType.SelectedItem = "LED module 60W"
+        Slide(Main.trbNiveau2, 1)
+        Assert.Equal("10", Main.txtPercentage2.Text)
+        Slide(Main.trbNiveau2, 3)
+        Assert.Equal("15", Main.txtPercentage2.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ATimeMovedPastLaterOnesPushesThemForward()
+        Slide(Main.trbTijd4, 50)
+        Slide(Main.trbTijd3, 40)
+        Slide(Main.trbTijd2, 30)
+        Slide(Main.trbTijd1, 45)
+        Assert.Equal({45, 45, 45, 50}, {Main.trbTijd1.Value, Main.trbTijd2.Value, Main.trbTijd3.Value, Main.trbTijd4.Value})
+        Assert.Equal("02:15", Main.txtStopTijd3.Text)
+        Assert.Equal("02:15", Main.txtStartTijd4.Text)
+        Assert.Equal("03:30", Main.txtStartTijd5.Text)
+        Slide(Main.trbTijd3, 20)
+        Assert.Equal(45, Main.trbTijd2.Value)
+    End Sub
+
+    <Fact>
+    Public Sub TheSavingAndItsCostFollowTheLampAndTheSchedule()
+        SetExampleSchedule()
+        Assert.Equal({"295", "211", "84", "28.5"}, {Main.lblMax.Text, Main.lblDim.Text, Main.lblBesparing.Text, Main.lblProcentueel.Text})
+        Assert.True(Main.pnlMinimum.Visible)
+        Assert.Equal(CInt(Main.pnlOmtrek.Top + Main.pnlOmtrek.Height - Main.pnlOmtrek.Height / 20 * 6), Main.pnlMinimum.Top)
+        Main.txtCost.Text = "0.5"
+        Assert.Equal(42.0, CDbl(Main.lblTotalSavingCost.Text))
+        Main.cmbCurrency.SelectedIndex = 2
+        Assert.Equal("£", Main.lblCurrency.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TheCostFieldTakesDigitsBackspaceAndOneDot()
+        Main.txtCost.Text = "12"
+        Assert.False(Refused(Main.txtCost, "7"c))
+        Assert.False(Refused(Main.txtCost, ChrW(8)))
+        Assert.False(Refused(Main.txtCost, "."c))
+        Assert.True(Refused(Main.txtCost, "a"c))
+        Main.txtCost.Text = "1.2"
+        Assert.True(Refused(Main.txtCost, "."c))
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesTheRecordWithTheLocationsOffset()
+        SetExampleSchedule()
+        Main.cmbMidnightOffset.SelectedItem = "Amsterdam (NL)"
+        Assert.Equal("Amsterdam (NL)", Global.DynaDimmer.My.MySettings.Default.SelectedApplicationOffset)
+        Main.txtDimregime.Text = "Park/Lane 1"
+        File.Delete(SavedFile("Park-Lane 1-----"))
+        Main.cmdSave.PerformClick()
+        ' 100 % of this lamp is raw level 94, sent doubled (BC); 20:00 is 2048 - 240 = 1808, and
+        ' the location's -20 minutes give 1828 (724). Lamp code 01, location code 09.
+        Assert.Equal("Park/Lane 1-----,BC,724,6C,814,6C,904,BC,97C,BC,0109FFFF" & vbCr & vbCrLf, File.ReadAllText(SavedFile("Park-Lane 1-----")))
+    End Sub
+
+    <Fact>
+    Public Sub SaveWithoutANameOrALampTypeGivesItsMessageAndWritesNothing()
+        Dim Before As Integer = Directory.GetFiles(".").Length
+        Main.cmdSave.PerformClick()
+        Pump(200)
+        Main.txtDimregime.Text = "NoLamp"
+        Main.cmdSave.PerformClick()
+        Pump(200)
+        Assert.Equal({"Please enter a name for the dimming regime.", "Please choose a lamp type."}, Boxes)
+        Assert.False(File.Exists(SavedFile("NoLamp----------")))
+    End Sub
+
+    <Fact>
+    Public Sub LoadRestoresASavedSchedule()
+        SetExampleSchedule()
+        Main.cmbMidnightOffset.SelectedItem = "Amsterdam (NL)"
+        Main.txtDimregime.Text = "Round trip"
+        Main.cmdSave.PerformClick()
+        Dim Other As frmDynaDimmer = NewMain(1)
+        Load(Other, SavedFile("Round trip------"))
+        Assert.Equal("Round trip------", Other.txtDimregime.Text)
+        Assert.Equal("SON-T 70W", Other.cmbLampType.Text)
+        Assert.Equal("Amsterdam (NL)", Other.cmbMidnightOffset.Text)
+        Assert.Equal({20, 36, 52, 60}, {Other.trbTijd1.Value, Other.trbTijd2.Value, Other.trbTijd3.Value, Other.trbTijd4.Value})
+        Assert.Equal({"100", "50", "50", "100", "100"}, {Other.txtPercentage1.Text, Other.txtPercentage2.Text, Other.txtPercentage3.Text, Other.txtPercentage4.Text, Other.txtPercentage5.Text})
+        Assert.Equal("20:00", Other.txtStopTijd1.Text)
+        Other.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LoadFallsBackToRowTwentyTwoForAnUnknownLocationAndReportsLampDataThatDoesNotFit()
+        File.WriteAllText("odd.dta", "Odd-------------,BC,724,02,814,6C,904,BC,97C,BC,01F0FFFF" & vbCrLf)
+        Load(Main, "odd.dta")
+        Assert.Equal("Central Europe (no offset)", Main.cmbMidnightOffset.Text)
+        Assert.Equal("100", Main.txtPercentage2.Text)
+        Assert.Equal({"The lamp data of this dimming regime does not fit the lamp table."}, Boxes)
+    End Sub
+End Class
