@@ -2,16 +2,10 @@
 Public Class ScheduleTests
     Implements IDisposable
 
-    Private ReadOnly Main As frmDynaDimmer = NewMain(1)
+    Private Main As frmDynaDimmer = NewMain(1)
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Main.Close()
-    End Sub
-
-    ''' <summary>Moves a track bar as the user does: its value, then its Scroll event.</summary>
-    Private Shared Sub Slide(ByVal Bar As TrackBar, ByVal Value As Integer)
-        Bar.Value = Value
-        Call_(Bar, "OnScroll", EventArgs.Empty)
     End Sub
 
     ''' <summary>Types one key into a text box; gives back whether the box refused it.</summary>
@@ -40,15 +34,8 @@ Public Class ScheduleTests
         Return GetType(FileDialog).GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialog)
     End Function
 
-    ''' <summary>The schedule of the saving example: 20:00 to 04:00 at 50 %.</summary>
     Private Sub SetExampleSchedule()
-        Main.cmbLampType.SelectedItem = "SON-T 70W"
-        Slide(Main.trbTijd4, 60)
-        Slide(Main.trbTijd3, 52)
-        Slide(Main.trbTijd2, 36)
-        Slide(Main.trbTijd1, 20)
-        Slide(Main.trbNiveau2, 10)
-        Slide(Main.trbNiveau3, 10)
+        SetSchedule(Main, "")
     End Sub
 
     Private Function SavedFile(ByVal Name As String) As String
@@ -150,7 +137,9 @@ Public Class ScheduleTests
         Main.cmbMidnightOffset.SelectedItem = "Amsterdam (NL)"
         Main.txtDimregime.Text = "Round trip"
         Main.cmdSave.PerformClick()
-        Dim Other As frmDynaDimmer = NewMain(1)
+        Main.Close()
+        Main = NewMain(1)
+        Dim Other As frmDynaDimmer = Main
         Load(Other, SavedFile("Round trip------"))
         Assert.Equal("Round trip------", Other.txtDimregime.Text)
         Assert.Equal("SON-T 70W", Other.cmbLampType.Text)
@@ -158,7 +147,6 @@ Public Class ScheduleTests
         Assert.Equal({20, 36, 52, 60}, {Other.trbTijd1.Value, Other.trbTijd2.Value, Other.trbTijd3.Value, Other.trbTijd4.Value})
         Assert.Equal({"100", "50", "50", "100", "100"}, {Other.txtPercentage1.Text, Other.txtPercentage2.Text, Other.txtPercentage3.Text, Other.txtPercentage4.Text, Other.txtPercentage5.Text})
         Assert.Equal("20:00", Other.txtStopTijd1.Text)
-        Other.Close()
     End Sub
 
     <Fact>

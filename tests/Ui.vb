@@ -64,24 +64,55 @@ Public Module Ui
         End While
     End Sub
 
-    ''' <summary>A main screen as the program opens it, in the build folder.</summary>
+    ''' <summary>
+    ''' The main screen as the program opens it (its default instance), in the build folder, with
+    ''' no COM port chosen.
+    ''' </summary>
     Public Function NewMain(ByVal Region As Integer, Optional ByVal Language As String = "English") As frmDynaDimmer
         Directory.SetCurrentDirectory(BuildFolder)
         Global.DynaDimmer.My.MySettings.Default.SelectedRegion = Region
         Global.DynaDimmer.My.MySettings.Default.SelectedApplicationLanguage = Language
         Global.DynaDimmer.My.MySettings.Default.SelectedProgrammerLanguage = Language
         Global.DynaDimmer.My.MySettings.Default.SelectedApplicationOffset = ""
+        Global.DynaDimmer.My.MySettings.Default.SelectedApplicationComport = ""
         WatchBoxes()
-        Dim Main As New frmDynaDimmer
+        Dim Main As frmDynaDimmer = Global.DynaDimmer.My.MyProject.Forms.frmDynaDimmer
         Main.Show()
         Pump(100)
         Return Main
+    End Function
+
+    ''' <summary>Runs the message loop until Condition holds, for Seconds at the most.</summary>
+    Public Function PumpUntil(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 8) As Boolean
+        Dim Until As Date = Now.AddSeconds(Seconds)
+        While Not Condition() AndAlso Now < Until
+            Pump(50)
+        End While
+        Return Condition()
     End Function
 
     ''' <summary>The open form of this kind, Nothing when there is none.</summary>
     Public Function Opened(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
     End Function
+
+    ''' <summary>Moves a track bar as the user does: its value, then its Scroll event.</summary>
+    Public Sub Slide(ByVal Bar As TrackBar, ByVal Value As Integer)
+        Bar.Value = Value
+        Call_(Bar, "OnScroll", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>The example schedule: lamp SON-T 70W, 50 % from 20:00 to 04:00, and a name.</summary>
+    Public Sub SetSchedule(ByVal Main As frmDynaDimmer, ByVal Name As String)
+        Main.cmbLampType.SelectedItem = "SON-T 70W"
+        Slide(Main.trbTijd4, 60)
+        Slide(Main.trbTijd3, 52)
+        Slide(Main.trbTijd2, 36)
+        Slide(Main.trbTijd1, 20)
+        Slide(Main.trbNiveau2, 10)
+        Slide(Main.trbNiveau3, 10)
+        Main.txtDimregime.Text = Name
+    End Sub
 
     ''' <summary>Calls a member of the form that the program keeps private.</summary>
     Public Function Call_(ByVal Target As Object, ByVal Name As String, ParamArray Args As Object()) As Object
