@@ -96,4 +96,84 @@ Partial Public Class frmDynaDimmer
     Private cmbUsbtxt As String
 #End Region
 
+#Region "Printing"
+
+    Private Sub PrintButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click
+        PrintDocument1.DocumentName = TitleString
+        PrintDocument1.Print()
+    End Sub
+
+    ''' <summary>
+    ''' One page: the title, the schedule as the screen shows it, the saving figures, and then the
+    ''' graph as five pairs of rectangles, the dark and the lit part of each step, in the colours of
+    ''' the panels and scaled from them to the room left on the page.
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim Lines As New List(Of String)
+        Dim Y As Single
+        Dim Scale As Single
+
+        printFont = New Font("Arial", 10)
+        printTitle = New Font("Arial", 16, FontStyle.Bold)
+        leftMargin = e.MarginBounds.Left
+        topMargin = e.MarginBounds.Top
+        lineheight = printFont.GetHeight(e.Graphics)
+
+        e.Graphics.DrawString(TitleString, printTitle, Brushes.Black, leftMargin, topMargin)
+
+        Lines.Add(lblDimregime.Text & ": " & txtDimregime.Text)
+        Lines.Add(lblLamp.Text & ": " & cmbLampType.Text)
+        Lines.Add(lblLocatie.Text & ": " & cmbMidnightOffset.Text)
+        Lines.Add(grpLichtNiveau1.Text & ": " & txtPercentage1.Text & " %   " & lblStart_1.Text & " " & txtStartTijd1.Text & "   " & lblStop_1.Text & " " & txtStopTijd1.Text)
+        Lines.Add(grpLichtNiveau2.Text & ": " & txtPercentage2.Text & " %   " & lblStart_2.Text & " " & txtStartTijd2.Text & "   " & lblStop_2.Text & " " & txtStopTijd2.Text)
+        Lines.Add(grpLichtNiveau3.Text & ": " & txtPercentage3.Text & " %   " & lblStart_3.Text & " " & txtStartTijd3.Text & "   " & lblStop_3.Text & " " & txtStopTijd3.Text)
+        Lines.Add(grpLichtNiveau4.Text & ": " & txtPercentage4.Text & " %   " & lblStart_4.Text & " " & txtStartTijd4.Text & "   " & lblStop_4.Text & " " & txtStopTijd4.Text)
+        Lines.Add(grpLichtNiveau5.Text & ": " & txtPercentage5.Text & " %   " & lblStart_5.Text & " " & txtStartTijd5.Text)
+        Lines.Add("")
+        Lines.Add(lblText.Text & ": " & lblMax.Text & " kWh")
+        Lines.Add(Label1.Text & ": " & lblDim.Text & " kWh")
+        Lines.Add(Label7.Text & ": " & lblBesparing.Text & " kWh")
+        Lines.Add(Label4.Text & ": " & lblProcentueel.Text & " %")
+        Lines.Add(Label12.Text & ": " & lblCurrency.Text & " " & lblTotalSavingCost.Text)
+
+        Y = topMargin + 2 * printTitle.GetHeight(e.Graphics)
+        For Each Line As String In Lines
+            e.Graphics.DrawString(Line, printFont, Brushes.Black, leftMargin, Y)
+            Y = Y + lineheight
+        Next
+
+        'The graph
+        PicturestartTop = Y + lineheight
+        Scale = Math.Min(e.MarginBounds.Width / pnlOmtrek.Width, (e.MarginBounds.Bottom - PicturestartTop) / pnlOmtrek.Height)
+        usercolordim = pnlDim1.BackColor
+        usercolorcht = pnlLicht1.BackColor
+        userbrushdim = New System.Drawing.SolidBrush(usercolordim)
+        userbrushcht = New System.Drawing.SolidBrush(usercolorcht)
+
+        RectFDim1 = PrintedRectangle(pnlDim1, Scale)
+        RectFDim2 = PrintedRectangle(pnlDim2, Scale)
+        RectFDim3 = PrintedRectangle(pnlDim3, Scale)
+        RectFDim4 = PrintedRectangle(pnlDim4, Scale)
+        RectFDim5 = PrintedRectangle(pnlDim5, Scale)
+        RectFCht1 = PrintedRectangle(pnlLicht1, Scale)
+        RectFCht2 = PrintedRectangle(pnlLicht2, Scale)
+        RectFCht3 = PrintedRectangle(pnlLicht3, Scale)
+        RectFCht4 = PrintedRectangle(pnlLicht4, Scale)
+        RectFCht5 = PrintedRectangle(pnlLicht5, Scale)
+
+        e.Graphics.FillRectangles(userbrushdim, New RectangleF() {RectFDim1, RectFDim2, RectFDim3, RectFDim4, RectFDim5})
+        e.Graphics.FillRectangles(userbrushcht, New RectangleF() {RectFCht1, RectFCht2, RectFCht3, RectFCht4, RectFCht5})
+        e.HasMorePages = False
+    End Sub
+
+    ''' <summary>
+    ''' Where a graph panel lands on the page. The panels lie in pnlOmtrek, so their places count
+    ''' from its corner.
+    ''' </summary>
+    Private Function PrintedRectangle(ByVal Part As Panel, ByVal Scale As Single) As RectangleF
+        Return New RectangleF(leftMargin + Part.Left * Scale, PicturestartTop + Part.Top * Scale, Part.Width * Scale, Part.Height * Scale)
+    End Function
+
+#End Region
+
 End Class
