@@ -119,7 +119,7 @@ Partial Public Class frmDynaDimmer
         topMargin = e.MarginBounds.Top
         lineheight = printFont.GetHeight(e.Graphics)
 
-        e.Graphics.DrawString(TitleString, printTitle, Brushes.Black, leftMargin, topMargin)
+        PrintText(e.Graphics, TitleString, printTitle, topMargin)
 
         Lines.Add(lblDimregime.Text & ": " & txtDimregime.Text)
         Lines.Add(lblLamp.Text & ": " & cmbLampType.Text)
@@ -138,7 +138,7 @@ Partial Public Class frmDynaDimmer
 
         Y = topMargin + 2 * printTitle.GetHeight(e.Graphics)
         For Each Line As String In Lines
-            e.Graphics.DrawString(Line, printFont, Brushes.Black, leftMargin, Y)
+            PrintText(e.Graphics, Line, printFont, Y)
             Y = Y + lineheight
         Next
 
@@ -164,6 +164,17 @@ Partial Public Class frmDynaDimmer
         e.Graphics.FillRectangles(userbrushdim, New RectangleF() {RectFDim1, RectFDim2, RectFDim3, RectFDim4, RectFDim5})
         e.Graphics.FillRectangles(userbrushcht, New RectangleF() {RectFCht1, RectFCht2, RectFCht3, RectFCht4, RectFCht5})
         e.HasMorePages = False
+    End Sub
+
+    ''' <summary>
+    ''' Text goes onto the page as a shape, in hundredths of an inch like the graph: Mono's printing
+    ''' places DrawString text in a unit of its own (points on a printer), under the graph.
+    ''' </summary>
+    Private Sub PrintText(ByVal Page As Graphics, ByVal Text As String, ByVal Face As Font, ByVal Y As Single)
+        Using Shape As New System.Drawing.Drawing2D.GraphicsPath
+            Shape.AddString(Text, Face.FontFamily, Face.Style, Face.SizeInPoints * 100 / 72, New PointF(leftMargin, Y), StringFormat.GenericDefault)
+            Page.FillPath(Brushes.Black, Shape)
+        End Using
     End Sub
 
     ''' <summary>
