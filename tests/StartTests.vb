@@ -9,6 +9,7 @@ Public Class StartTests
     Public Shared Sub ChooseLanguageAndOk()
         Settings.SelectedRegion = 1
         Settings.SelectedApplicationLanguage = ""
+        Settings.SelectedApplicationComport = ""
         Dim Start As New Welcome
         Start.Show()
         Pump(200)
@@ -41,6 +42,7 @@ Public Class StartTests
     Public Shared Sub SetupAndBack()
         Settings.SelectedRegion = 1
         Settings.SelectedApplicationLanguage = "English"
+        Settings.SelectedApplicationComport = ""
         Dim Start As New Welcome
         Start.Show()
         Pump(200)
