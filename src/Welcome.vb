@@ -264,7 +264,7 @@ Public Class Welcome
             cmbApplicationLanguage.DataSource = Array.FindAll(Language_NA, Function(Name) Name IsNot Nothing)
         End If
         ' Text is bound to SelectedApplicationLanguage with OnPropertyChanged, so later picks
-        ' write straight back into the settings.
+        ' write straight back into the settings (not under Mono: there OK saves the choice).
         cmbApplicationLanguage.Text = My.Settings.SelectedApplicationLanguage
 
     End Sub

@@ -103,10 +103,7 @@ Public Class DeviceTests
         Main.txtDimregime.Text = "Other"
         Main.cmdOphalenB.PerformClick()
         Assert.True(PumpUntil(Function() Main.txtDimregime.Text = "Bee-------------"))
-        Assert.Equal("SON-T 70W", Main.cmbLampType.Text)
-        Assert.Equal("Central Europe (no offset)", Main.cmbMidnightOffset.Text)
-        Assert.Equal({20, 36, 52, 60}, {Main.trbTijd1.Value, Main.trbTijd2.Value, Main.trbTijd3.Value, Main.trbTijd4.Value})
-        Assert.Equal({"100", "50", "50", "100", "100"}, {Main.txtPercentage1.Text, Main.txtPercentage2.Text, Main.txtPercentage3.Text, Main.txtPercentage4.Text, Main.txtPercentage5.Text})
+        AssertExampleSchedule(Main, "Central Europe (no offset)")
         Assert.Equal("04:00", Main.txtStartTijd4.Text)
     End Sub
 

@@ -34,9 +34,6 @@ Public Class ScheduleTests
         Return GetType(FileDialog).GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialog)
     End Function
 
-    Private Sub SetExampleSchedule()
-        SetSchedule(Main, "")
-    End Sub
 
     Private Function SavedFile(ByVal Name As String) As String
         Return "C:\DynadimmerDimmingShapes\" & Name & ".dta"
@@ -85,7 +82,7 @@ Public Class ScheduleTests
 
     <Fact>
     Public Sub TheSavingAndItsCostFollowTheLampAndTheSchedule()
-        SetExampleSchedule()
+        SetSchedule(Main, "")
         Assert.Equal({"295", "211", "84", "28.5"}, {Main.lblMax.Text, Main.lblDim.Text, Main.lblBesparing.Text, Main.lblProcentueel.Text})
         Assert.True(Main.pnlMinimum.Visible)
         Assert.Equal(CInt(Main.pnlOmtrek.Top + Main.pnlOmtrek.Height - Main.pnlOmtrek.Height / 20 * 6), Main.pnlMinimum.Top)
@@ -108,7 +105,7 @@ Public Class ScheduleTests
 
     <Fact>
     Public Sub SaveWritesTheRecordWithTheLocationsOffset()
-        SetExampleSchedule()
+        SetSchedule(Main, "")
         Main.cmbMidnightOffset.SelectedItem = "Amsterdam (NL)"
         Assert.Equal("Amsterdam (NL)", Global.DynaDimmer.My.MySettings.Default.SelectedApplicationOffset)
         Main.txtDimregime.Text = "Park/Lane 1"
@@ -133,20 +130,16 @@ Public Class ScheduleTests
 
     <Fact>
     Public Sub LoadRestoresASavedSchedule()
-        SetExampleSchedule()
+        SetSchedule(Main, "")
         Main.cmbMidnightOffset.SelectedItem = "Amsterdam (NL)"
         Main.txtDimregime.Text = "Round trip"
         Main.cmdSave.PerformClick()
         Main.Close()
         Main = NewMain(1)
-        Dim Other As frmDynaDimmer = Main
-        Load(Other, SavedFile("Round trip------"))
-        Assert.Equal("Round trip------", Other.txtDimregime.Text)
-        Assert.Equal("SON-T 70W", Other.cmbLampType.Text)
-        Assert.Equal("Amsterdam (NL)", Other.cmbMidnightOffset.Text)
-        Assert.Equal({20, 36, 52, 60}, {Other.trbTijd1.Value, Other.trbTijd2.Value, Other.trbTijd3.Value, Other.trbTijd4.Value})
-        Assert.Equal({"100", "50", "50", "100", "100"}, {Other.txtPercentage1.Text, Other.txtPercentage2.Text, Other.txtPercentage3.Text, Other.txtPercentage4.Text, Other.txtPercentage5.Text})
-        Assert.Equal("20:00", Other.txtStopTijd1.Text)
+        Load(Main, SavedFile("Round trip------"))
+        Assert.Equal("Round trip------", Main.txtDimregime.Text)
+        AssertExampleSchedule(Main, "Amsterdam (NL)")
+        Assert.Equal("20:00", Main.txtStopTijd1.Text)
     End Sub
 
     <Fact>

@@ -114,6 +114,14 @@ Public Module Ui
         Main.txtDimregime.Text = Name
     End Sub
 
+    ''' <summary>Checks that the screen shows the example schedule of SetSchedule at Location.</summary>
+    Public Sub AssertExampleSchedule(ByVal Main As frmDynaDimmer, ByVal Location As String)
+        Assert.Equal("SON-T 70W", Main.cmbLampType.Text)
+        Assert.Equal(Location, Main.cmbMidnightOffset.Text)
+        Assert.Equal({20, 36, 52, 60}, {Main.trbTijd1.Value, Main.trbTijd2.Value, Main.trbTijd3.Value, Main.trbTijd4.Value})
+        Assert.Equal({"100", "50", "50", "100", "100"}, {Main.txtPercentage1.Text, Main.txtPercentage2.Text, Main.txtPercentage3.Text, Main.txtPercentage4.Text, Main.txtPercentage5.Text})
+    End Sub
+
     ''' <summary>Calls a member of the form that the program keeps private.</summary>
     Public Function Call_(ByVal Target As Object, ByVal Name As String, ParamArray Args As Object()) As Object
         Return Target.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(Target, Args)
