@@ -254,7 +254,9 @@ Public Class Welcome
             My.Settings.SelectedRegion = cmbProgrammerRegion.SelectedIndex
             My.Settings.Save()
         End If
-
+        ' Assigning a DataSource selects its first entry, which the binding writes into the
+        ' setting, so the saved language is kept aside first.
+        Dim SavedLanguage As String = My.Settings.SelectedApplicationLanguage
 
         If cmbProgrammerRegion.SelectedIndex = 0 Then
             cmbApplicationLanguage.DataSource = Array.FindAll(Language_Asia, Function(Name) Name IsNot Nothing)
@@ -265,7 +267,7 @@ Public Class Welcome
         End If
         ' Text is bound to SelectedApplicationLanguage with OnPropertyChanged, so later picks
         ' write straight back into the settings (not under Mono: there OK saves the choice).
-        cmbApplicationLanguage.Text = My.Settings.SelectedApplicationLanguage
+        cmbApplicationLanguage.Text = SavedLanguage
 
     End Sub
 

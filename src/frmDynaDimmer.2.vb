@@ -375,7 +375,7 @@ Partial Public Class frmDynaDimmer
             SelectedLanguage = SelectedLanguage + 1
         Loop
         If SelectedLanguage >= UBound(Language) Then SelectedLanguage = 1
-        cmbApplicatieLanguage.SelectedItem = SelectedLanguage
+        cmbApplicatieLanguage.SelectedItem = Language(SelectedLanguage, 2)
         If (My.Settings.SelectedApplicationLanguage = "") Then cmbApplicatieLanguage.Text = Language(1, 2)
 
         SelectedProgrammerLanguage = 1
@@ -384,19 +384,19 @@ Partial Public Class frmDynaDimmer
             SelectedProgrammerLanguage = SelectedProgrammerLanguage + 1
         Loop
         If SelectedProgrammerLanguage >= UBound(Language) Then SelectedProgrammerLanguage = 1
-        cmbProgrammerLanguage.SelectedItem = SelectedProgrammerLanguage
+        cmbProgrammerLanguage.SelectedItem = Language(SelectedProgrammerLanguage, 2)
         If (My.Settings.SelectedProgrammerLanguage = "") Then cmbProgrammerLanguage.Text = Language(1, 2)
 
 
         SelectedMidnightOffset = 1
         Do Until SelectedMidnightOffset > UBound(MidNightOffset)
-            If MidNightOffset(SelectedMidnightOffset, 1) = My.Settings.SelectedApplicationOffset Then Exit Do
+            If MidNightOffset(SelectedMidnightOffset, 2) = My.Settings.SelectedApplicationOffset Then Exit Do
             SelectedMidnightOffset = SelectedMidnightOffset + 1
         Loop
         ' A failed search leaves the index at 257, which this resets to row 1.
         If SelectedMidnightOffset > 254 Then SelectedMidnightOffset = 1
 
-        cmbMidnightOffset.SelectedItem = SelectedMidnightOffset
+        cmbMidnightOffset.SelectedItem = MidNightOffset(SelectedMidnightOffset, 2)
         If (My.Settings.SelectedApplicationOffset = "") Then
             If (My.Settings.SelectedRegion = 3) Then
                 ' When no offset was saved, region 3 defaults to offset row 5 and other regions to

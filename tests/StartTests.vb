@@ -133,6 +133,18 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub TheMainScreenSelectsTheSavedLanguagesAndLocation()
+        Directory.SetCurrentDirectory(BuildFolder)
+        Settings.SelectedRegion = 1
+        Settings.SelectedApplicationLanguage = "Nederlands"
+        Settings.SelectedProgrammerLanguage = "Nederlands"
+        Settings.SelectedApplicationOffset = "Madrid (ES)"
+        Using Main As New frmDynaDimmer
+            Assert.Equal({"Nederlands", "Nederlands", "Madrid (ES)"}, {Main.cmbApplicatieLanguage.Text, Main.cmbProgrammerLanguage.Text, Main.cmbMidnightOffset.Text})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MainScreenListsLampTypesAndLocationsInTheChosenLanguage()
         Dim Main As frmDynaDimmer = NewMain(1)
         Assert.Equal(New Object() {"SON-T 70W", "SON-T 100W", "CDO-TT 150W", "LED module 60W"}, Main.cmbLampType.Items.Cast(Of Object).ToArray())
