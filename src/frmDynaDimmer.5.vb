@@ -42,7 +42,7 @@ Partial Public Class frmDynaDimmer
             Next J
 
             ' A miss leaves J at 101 after the loop.
-            If J >= 100 Then
+            If J > 100 Then
                 pnlMinimum.Visible = False
                 Exit Sub
             End If
@@ -721,12 +721,13 @@ Partial Public Class frmDynaDimmer
 
                     AdjustTitleText(txts)
 
-                    If txts <> txtDimregime.Text Then
+                    If txts <> Mid(txtDimregime.Text + "------------------", 1, 16) Then
                         If GangProgrammingState = GangProgrammingStateEnum.UnitReplaced Then
                             GangProgrammingState = GangProgrammingStateEnum.UnitReadyToProgrammed
                         End If
                     Else
-                        ' Green is shown only when the unit's name equals txtDimregime.
+                        ' Green is shown only when the unit's name equals txtDimregime as
+                        ' ProgramDimRegimeUSB writes it: 16 characters, padded with dashes.
                         pbxGangProgrammingState.Image = My.Resources.bullet_green
                     End If
                 Catch

@@ -146,6 +146,7 @@ Public Class DeviceTests
         SetSchedule("Street")
         Main.btnUsbProgram.PerformClick()
         Assert.True(PumpUntil(Function() Main.Text.EndsWith("(Street----------)")))
+        Assert.Equal(Global.DynaDimmer.My.Resources.bullet_green.GetPixel(8, 8), DirectCast(Main.pbxGangProgrammingState.Image, Bitmap).GetPixel(8, 8))
         Assert.Contains("STORED U:Street----------" & Record, Unit.Output)
         Main.txtDimregime.Text = "Other"
         Slide(Main.trbNiveau2, 20)
