@@ -269,7 +269,7 @@ Partial Public Class frmDynaDimmer
 
         ' Only names containing ".dta", matched case-sensitively, are read.
         If InStr(ofdSelectFile.FileName, ".dta", vbBinaryCompare) = 0 Then
-
+            fs.Close()
             Exit Sub
 
         End If
@@ -480,7 +480,7 @@ Partial Public Class frmDynaDimmer
                 h = h + 1
             Loop
 
-            If h >= 100 Then
+            If h > 100 Then
                 MsgBox(Language(SelectedApplicationLanguage, 36))
                 Exit Function
             End If
