@@ -8,24 +8,24 @@ Partial Public Class frmDynaDimmer
     ''' to 0, and (38 Mod 4) * 15 = 30 minutes, so "00:30".
     ''' </summary>
     Private Sub trbTijd4_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trbTijd4.Scroll
-        Dim U As Integer
-        Dim V As Integer
-        U = trbTijd4.Value \ 4 + 15
-        If U >= 24 Then
-            U -= 24
+        Dim Hh As Integer
+        Dim Mm As Integer
+        Hh = trbTijd4.Value \ 4 + 15
+        If Hh >= 24 Then
+            Hh -= 24
         End If
-        V = (trbTijd4.Value Mod 4) * 15
+        Mm = (trbTijd4.Value Mod 4) * 15
         ' Region 3 shows 12-hour time. Hour 0 is shown as "12 AM".
         If My.Settings.SelectedRegion = 3 Then
-            If U = 0 Then
-                Me.txtStopTijd4.Text = "12:" & Microsoft.VisualBasic.Right("0" & V, 2) & " AM"
-            ElseIf U > 12 Then
-                Me.txtStopTijd4.Text = CStr(U - 12) & ":" & Microsoft.VisualBasic.Right("0" & V, 2) & " PM"
+            If Hh = 0 Then
+                Me.txtStopTijd4.Text = "12:" & Microsoft.VisualBasic.Right("0" & Mm, 2) & " AM"
+            ElseIf Hh > 12 Then
+                Me.txtStopTijd4.Text = CStr(Hh - 12) & ":" & Microsoft.VisualBasic.Right("0" & Mm, 2) & " PM"
             Else
-                Me.txtStopTijd4.Text = CStr(U) & ":" & Microsoft.VisualBasic.Right("0" & V, 2) & " AM"
+                Me.txtStopTijd4.Text = CStr(Hh) & ":" & Microsoft.VisualBasic.Right("0" & Mm, 2) & " AM"
             End If
         Else
-            Me.txtStopTijd4.Text = Microsoft.VisualBasic.Right("0" & U, 2) & ":" & Microsoft.VisualBasic.Right("0" & V, 2)
+            Me.txtStopTijd4.Text = Microsoft.VisualBasic.Right("0" & Hh, 2) & ":" & Microsoft.VisualBasic.Right("0" & Mm, 2)
         End If
         ' Segment 5 starts where segment 4 stops, so both labels must always match.
         Me.txtStartTijd5.Text = Me.txtStopTijd4.Text
@@ -241,55 +241,53 @@ Partial Public Class frmDynaDimmer
             Dim vTientallen As String
             Dim vHonderdtallen As String
             Dim vDuizendtallen As String
-            ' vHex ends up holding the most significant digit and vDuizendtallen the least
-            ' significant.
-            vDuizendtallen = Microsoft.VisualBasic.Mid(vHex, 4, 1)
-            vHonderdtallen = Microsoft.VisualBasic.Mid(vHex, 3, 1)
-            vTientallen = Microsoft.VisualBasic.Mid(vHex, 2, 1)
-            vHex = Microsoft.VisualBasic.Mid(vHex, 1, 1)
+            vEenheden = Microsoft.VisualBasic.Mid(vHex, 4, 1)
+            vTientallen = Microsoft.VisualBasic.Mid(vHex, 3, 1)
+            vHonderdtallen = Microsoft.VisualBasic.Mid(vHex, 2, 1)
+            vDuizendtallen = Microsoft.VisualBasic.Mid(vHex, 1, 1)
 
             Dim t As Long
             Dim u As Long
             Dim v As Long
-            Dim s As Long = t = u = v = 0
-            If "0" <= vHex And vHex <= "9" Then
-                s = CInt(vHex)
-            End If
-            If "A" <= vHex And vHex <= "F" Then
-                s = 10 + Asc(vHex) - Asc("A")
-            End If
-            If "a" <= vHex And vHex <= "f" Then
-                s = 10 + Asc(vHex) - Asc("a")
-            End If
-            ' A character outside 0-9, A-F and a-f leaves that digit at 0.
-            If "0" <= vTientallen And vTientallen <= "9" Then
-                t = CInt(vTientallen)
-            End If
-            If "A" <= vTientallen And vTientallen <= "F" Then
-                t = 10 + Asc(vTientallen) - Asc("A")
-            End If
-            If "a" <= vTientallen And vTientallen <= "f" Then
-                t = 10 + Asc(vTientallen) - Asc("a")
-            End If
-
-            If "0" <= vHonderdtallen And vHonderdtallen <= "9" Then
-                u = CInt(vHonderdtallen)
-            End If
-            If "A" <= vHonderdtallen And vHonderdtallen <= "F" Then
-                u = 10 + Asc(vHonderdtallen) - Asc("A")
-            End If
-            If "a" <= vHonderdtallen And vHonderdtallen <= "f" Then
-                u = 10 + Asc(vHonderdtallen) - Asc("a")
-            End If
-
+            Dim s As Long
             If "0" <= vDuizendtallen And vDuizendtallen <= "9" Then
-                v = CInt(vDuizendtallen)
+                s = CInt(vDuizendtallen)
             End If
             If "A" <= vDuizendtallen And vDuizendtallen <= "F" Then
-                v = 10 + Asc(vDuizendtallen) - Asc("A")
+                s = 10 + Asc(vDuizendtallen) - Asc("A")
             End If
             If "a" <= vDuizendtallen And vDuizendtallen <= "f" Then
-                v = 10 + Asc(vDuizendtallen) - Asc("a")
+                s = 10 + Asc(vDuizendtallen) - Asc("a")
+            End If
+            ' A character outside 0-9, A-F and a-f leaves that digit at 0.
+            If "0" <= vHonderdtallen And vHonderdtallen <= "9" Then
+                t = CInt(vHonderdtallen)
+            End If
+            If "A" <= vHonderdtallen And vHonderdtallen <= "F" Then
+                t = 10 + Asc(vHonderdtallen) - Asc("A")
+            End If
+            If "a" <= vHonderdtallen And vHonderdtallen <= "f" Then
+                t = 10 + Asc(vHonderdtallen) - Asc("a")
+            End If
+
+            If "0" <= vTientallen And vTientallen <= "9" Then
+                u = CInt(vTientallen)
+            End If
+            If "A" <= vTientallen And vTientallen <= "F" Then
+                u = 10 + Asc(vTientallen) - Asc("A")
+            End If
+            If "a" <= vTientallen And vTientallen <= "f" Then
+                u = 10 + Asc(vTientallen) - Asc("a")
+            End If
+
+            If "0" <= vEenheden And vEenheden <= "9" Then
+                v = CInt(vEenheden)
+            End If
+            If "A" <= vEenheden And vEenheden <= "F" Then
+                v = 10 + Asc(vEenheden) - Asc("A")
+            End If
+            If "a" <= vEenheden And vEenheden <= "f" Then
+                v = 10 + Asc(vEenheden) - Asc("a")
             End If
 
 
@@ -345,13 +343,13 @@ foutje:
         vPercentage4Value = Me.Data(vL, 2 + CInt(Me.txtPercentage4.Text) / 5) * 2
         vPercentage5Value = Me.Data(vL, 2 + CInt(Me.txtPercentage5.Text) / 5) * 2
 
-        ' Tick * 15 is minutes after 15:00, and 540 minutes after 15:00 is midnight. With O = 0,
-        ' tick 36 (00:00) gives 2048 and tick 40 (01:00) gives 2108, sent as "83C". O is
-        ' subtracted in minutes.
-        vTime1 = 2048 + (CInt(Me.trbTijd1.Value * 15) - 540) - O
-        vTime2 = 2048 + (CInt(Me.trbTijd2.Value * 15) - 540) - O
-        vTime3 = 2048 + (CInt(Me.trbTijd3.Value * 15) - 540) - O
-        vTime4 = 2048 + (CInt(Me.trbTijd4.Value * 15) - 540) - O
+        ' Tick * 15 is minutes after 15:00, and 540 minutes after 15:00 is midnight. With no
+        ' midnight offset, tick 36 (00:00) gives 2048 and tick 40 (01:00) gives 2108, sent as "83C".
+        ' The offset is subtracted in minutes.
+        vTime1 = 2048 + (Me.trbTijd1.Value * 15 - 540) - MidnightOffsetMinutes
+        vTime2 = 2048 + (Me.trbTijd2.Value * 15 - 540) - MidnightOffsetMinutes
+        vTime3 = 2048 + (Me.trbTijd3.Value * 15 - 540) - MidnightOffsetMinutes
+        vTime4 = 2048 + (Me.trbTijd4.Value * 15 - 540) - MidnightOffsetMinutes
 
 
         ' The name is padded with dashes and cut to 16 characters so that every later field keeps
@@ -433,36 +431,32 @@ foutje:
 
         Dim vUur As Integer
         Dim vMinuut As Integer
-        Dim vInfoString As String
         Dim vL_code As Integer
         Dim VTijd As Integer
         ' ;GET,A,1111111111111111,25,7C1,25,842,25,898,25,8EF,25,955,01,FFFF
-        vInfoString = ""
-
-        vInfoString = ReceivedString
-        vL_code = HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 49, 2))
+        vL_code = HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 49, 2))
         ' A lamp code above 100 is replaced by 1.
         If vL_code > 100 Then
             vL_code = 1
         End If
-        If HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 51, 2)) <= 255 Then
+        If HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 51, 2)) <= 255 Then
             ' The received code is used directly as the MidNightOffset row, and column 2 holds the
             ' combo box text.
-            Me.cmbMidnightOffset.SelectedItem = MidNightOffset(CInt(HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 51, 2))), 2)
+            Me.cmbMidnightOffset.SelectedItem = MidNightOffset(CInt(HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 51, 2))), 2)
         Else
             Me.cmbMidnightOffset.SelectedItem = MidNightOffset(1, 2)
         End If
 
         ' The \ 2 undoes the doubling done when programming.
-        Me.trbNiveau1.Value = CalculateValue(vL_code, CInt(HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 18, 2)) \ 2))
-        Me.trbNiveau2.Value = CalculateValue(vL_code, CInt(HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 25, 2)) \ 2))
-        Me.trbNiveau3.Value = CalculateValue(vL_code, CInt(HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 32, 2)) \ 2))
-        Me.trbNiveau4.Value = CalculateValue(vL_code, CInt(HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 39, 2)) \ 2))
-        Me.trbNiveau5.Value = CalculateValue(vL_code, CInt(HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 46, 2)) \ 2))
+        Me.trbNiveau1.Value = CalculateValue(vL_code, CInt(HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 18, 2)) \ 2))
+        Me.trbNiveau2.Value = CalculateValue(vL_code, CInt(HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 25, 2)) \ 2))
+        Me.trbNiveau3.Value = CalculateValue(vL_code, CInt(HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 32, 2)) \ 2))
+        Me.trbNiveau4.Value = CalculateValue(vL_code, CInt(HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 39, 2)) \ 2))
+        Me.trbNiveau5.Value = CalculateValue(vL_code, CInt(HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 46, 2)) \ 2))
 
-        ' This inverts the programming formula. With O = 0, 2108 - 2048 + 540 = 600, and 600 \ 15
-        ' = tick 40. Minutes that are not on a 15-minute step are rounded down.
-        VTijd = CInt((HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 21, 3)) - 2048 + O + 540) \ 15)
+        ' This inverts the programming formula. With no midnight offset, 2108 - 2048 + 540 = 600,
+        ' and 600 \ 15 = tick 40. Minutes that are not on a 15-minute step are rounded down.
+        VTijd = CInt((HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 21, 3)) - 2048 + MidnightOffsetMinutes + 540) \ 15)
         ' A time outside the bar's range falls back to tick 0 instead of raising an error.
         If (VTijd < trbTijd1.Minimum) Or (VTijd > trbTijd1.Maximum) Then
             Me.trbTijd1.Value = 0
@@ -470,21 +464,21 @@ foutje:
             Me.trbTijd1.Value = VTijd
         End If
 
-        VTijd = CInt((HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 28, 3)) - 2048 + O + 540) \ 15)
+        VTijd = CInt((HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 28, 3)) - 2048 + MidnightOffsetMinutes + 540) \ 15)
         If (VTijd < trbTijd2.Minimum) Or (VTijd > trbTijd2.Maximum) Then
             Me.trbTijd2.Value = 0
         Else
             Me.trbTijd2.Value = VTijd
         End If
 
-        VTijd = CInt((HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 35, 3)) - 2048 + O + 540) \ 15)
+        VTijd = CInt((HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 35, 3)) - 2048 + MidnightOffsetMinutes + 540) \ 15)
         If (VTijd < trbTijd3.Minimum) Or (VTijd > trbTijd3.Maximum) Then
             Me.trbTijd3.Value = 0
         Else
             Me.trbTijd3.Value = VTijd
         End If
 
-        VTijd = CInt((HexToInt(Microsoft.VisualBasic.Mid(vInfoString, 42, 3)) - 2048 + O + 540) \ 15)
+        VTijd = CInt((HexToInt(Microsoft.VisualBasic.Mid(ReceivedString, 42, 3)) - 2048 + MidnightOffsetMinutes + 540) \ 15)
         If (VTijd < trbTijd4.Minimum) Or (VTijd > trbTijd4.Maximum) Then
             Me.trbTijd4.Value = 0
         Else
@@ -492,7 +486,7 @@ foutje:
         End If
 
         ' Set the name last so that the lamp and level lookups above do not depend on it.
-        Me.txtDimregime.Text = Microsoft.VisualBasic.Mid(vInfoString, 1, 16)
+        Me.txtDimregime.Text = Microsoft.VisualBasic.Mid(ReceivedString, 1, 16)
 
 
         Dim vRegister As Integer
@@ -522,7 +516,7 @@ foutje:
         Me.txtPercentage5.Text = CStr(Me.trbNiveau5.Value * 5)
 
         ' Same 15-minute tick formatting as trbTijd4_Scroll.
-        vUur = CInt(Me.trbTijd1.Value \ 4 + 15)
+        vUur = Me.trbTijd1.Value \ 4 + 15
         If vUur >= 24 Then
             vUur = vUur - 24
         End If
@@ -541,7 +535,7 @@ foutje:
         Me.txtStartTijd2.Text = Me.txtStopTijd1.Text
 
 
-        vUur = CInt(Me.trbTijd2.Value \ 4 + 15)
+        vUur = Me.trbTijd2.Value \ 4 + 15
         If vUur >= 24 Then
             vUur = vUur - 24
         End If
@@ -559,7 +553,7 @@ foutje:
         End If
         Me.txtStartTijd3.Text = Me.txtStopTijd2.Text
 
-        vUur = CInt(Me.trbTijd3.Value \ 4 + 15)
+        vUur = Me.trbTijd3.Value \ 4 + 15
         If vUur >= 24 Then
             vUur = vUur - 24
         End If
@@ -577,7 +571,7 @@ foutje:
         End If
         Me.txtStartTijd4.Text = Me.txtStopTijd3.Text
 
-        vUur = CInt(Me.trbTijd4.Value \ 4 + 15)
+        vUur = Me.trbTijd4.Value \ 4 + 15
         If vUur >= 24 Then
             vUur = vUur - 24
         End If

@@ -297,7 +297,7 @@ Partial Public Class frmDynaDimmer
         ' It is here that it user is informed when this process fails.
 
         '----------------------------------------------------------
-        tx = ";GET," & CStr(LastWrittenMemorySlot) & Chr(13)
+        tx = ";GET," & LastWrittenMemorySlot & vbCr
 
         SerialWrite(tx)
 
@@ -350,8 +350,8 @@ Partial Public Class frmDynaDimmer
         If I > 254 Then
             I = 1
         End If
-        O = MidNightOffset(I, 3) 'Actual offset multiplied by 60 so the variable can be compared with time entry variables, which are in minutes
-        OIndex = MidNightOffset(I, 1)
+        MidnightOffsetMinutes = MidNightOffset(I, 3) 'Actual offset multiplied by 60 so the variable can be compared with time entry variables, which are in minutes
+        MidnightOffsetIndex = MidNightOffset(I, 1)
 
 
     End Sub
@@ -429,7 +429,7 @@ Partial Public Class frmDynaDimmer
 #End Region
 
 #Region "Programmer Language"
-    Private Sub cmbProgrammerLanguage_SelectionChangeCommitted_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbProgrammerLanguage.SelectionChangeCommitted
+    Private Sub cmbProgrammerLanguage_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbProgrammerLanguage.SelectionChangeCommitted
         Dim J As Integer
         Dim tx As String = ""
 
@@ -458,7 +458,7 @@ Partial Public Class frmDynaDimmer
             timConnect.Enabled = True
 
             'New language string is sent to programmer in notification text
-            tx = "TXT_BATG:" & Language(SelectedProgrammerlanguage, 51) & Chr(13)
+            tx = "TXT_BATG:" & Language(SelectedProgrammerlanguage, 51) & vbCr
 
             SerialWrite(tx)
 
@@ -587,12 +587,12 @@ Partial Public Class frmDynaDimmer
         I5 = Data(J, 2 + CInt(txtPercentage5.Text) / 5) * 2
 
         'Times
-        t1 = 2048 + trbTijd1.Value * 15 - 540 - O
-        ' Each time is 2048 + trackbar * 15 - 540 - O, with O in minutes. For example, trackbar 36
-        ' with O = 0 gives 2048 + 540 - 540 = 2048.
-        t2 = 2048 + trbTijd2.Value * 15 - 540 - O
-        t3 = 2048 + trbTijd3.Value * 15 - 540 - O
-        t4 = 2048 + trbTijd4.Value * 15 - 540 - O
+        t1 = 2048 + trbTijd1.Value * 15 - 540 - MidnightOffsetMinutes
+        ' Each time is 2048 + trackbar * 15 - 540 - the midnight offset in minutes. For example,
+        ' trackbar 36 with no offset gives 2048 + 540 - 540 = 2048.
+        t2 = 2048 + trbTijd2.Value * 15 - 540 - MidnightOffsetMinutes
+        t3 = 2048 + trbTijd3.Value * 15 - 540 - MidnightOffsetMinutes
+        t4 = 2048 + trbTijd4.Value * 15 - 540 - MidnightOffsetMinutes
 
         'Evaluate the dimregime in LVD and send the string
         txthex = ";PUT," & Mid(txtDimregime.Text + "------------------", 1, 16) & "," & _
@@ -600,7 +600,7 @@ Partial Public Class frmDynaDimmer
                 ConvertToHex2(I2) & "," & ConvertToHex3(t2) & "," & _
                 ConvertToHex2(I3) & "," & ConvertToHex3(t3) & "," & _
                 ConvertToHex2(I4) & "," & ConvertToHex3(t4) & "," & _
-                ConvertToHex2(I5) & "," & ConvertToHex2(Data(J, 1)) & ConvertToHex2(MidNightOffset(cmbMidnightOffset.SelectedIndex + 1, 1)) & "FFFF" & Chr(13)
+                ConvertToHex2(I5) & "," & ConvertToHex2(Data(J, 1)) & ConvertToHex2(MidNightOffset(cmbMidnightOffset.SelectedIndex + 1, 1)) & "FFFF" & vbCr
 
         ' This line sends instructions to the Dimmer
         SerialWrite(txthex)
@@ -669,8 +669,8 @@ Partial Public Class frmDynaDimmer
         ' Beginning of USB Dim regime selecter handelaar.
 
 
-        Dim txts As String = ""
-        Dim rec As String = ""
+        Dim Reply As String = ""
+        Dim Request As String = ""
         ' Static keeps the state across ticks. UnitReplaced is entered only when no unit answers.
         ' UnitReadyToProgrammed is reached only from UnitReplaced, when a unit reports a name
         ' other than txtDimregime. So a unit must be unplugged and a different one connected
@@ -686,18 +686,18 @@ Partial Public Class frmDynaDimmer
             'ID OPVRAGEN!  
 
             Try
-                rec = ";GET" & Chr(13)
-                SerialWrite(rec)
+                Request = ";GET" & vbCr
+                SerialWrite(Request)
 
-                ' ReadExisting does not wait for the reply, so txts holds only what had already
+                ' ReadExisting does not wait for the reply, so Reply holds only what had already
                 ' reached the receive buffer when it is called.
-                txts = SerialPort.ReadExisting
+                Reply = SerialPort.ReadExisting
 
             Catch 'Onfortunately reading ends in runtime error when LVD is unplugged
             End Try
 
             ' Five characters or fewer is treated as no unit connected.
-            If txts.Length <= 5 Then
+            If Reply.Length <= 5 Then
                 '----------------------------------------------------------------------------------
 
                 'There is no reply from the requirement of the ID and Dimlevels.
@@ -711,17 +711,17 @@ Partial Public Class frmDynaDimmer
                 GangProgrammingState = GangProgrammingStateEnum.UnitReplaced
             Else
                 Try
-                    RetrievedUsbDimRegime = txts
+                    RetrievedUsbDimRegime = Reply
                     ' The first six characters of the reply are skipped and the next 16 are kept
                     ' as the unit's regime name, the same width as the name field written by
                     ' ProgramDimRegimeUSB. A reply of 6 to 21 characters makes Substring or Remove
                     ' throw, and the Catch then leaves the state unchanged.
-                    txts = txts.Substring(6)
-                    txts = txts.Remove(16)
+                    Reply = Reply.Substring(6)
+                    Reply = Reply.Remove(16)
 
-                    AdjustTitleText(txts)
+                    AdjustTitleText(Reply)
 
-                    If txts <> Mid(txtDimregime.Text + "------------------", 1, 16) Then
+                    If Reply <> Mid(txtDimregime.Text + "------------------", 1, 16) Then
                         If GangProgrammingState = GangProgrammingStateEnum.UnitReplaced Then
                             GangProgrammingState = GangProgrammingStateEnum.UnitReadyToProgrammed
                         End If
@@ -888,8 +888,8 @@ Partial Public Class frmDynaDimmer
     Private Sub txtCost_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCost.KeyPress
 
 
-        ' Backspace, ChrW(8), passes so deleting still works. A second dot is rejected below.
-        If Char.IsDigit(e.KeyChar) Or e.KeyChar = ChrW(8) Or CStr(e.KeyChar) = "." Then
+        ' Backspace passes so deleting still works. A second dot is rejected below.
+        If Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back Or CStr(e.KeyChar) = "." Then
 
 
             If CStr(e.KeyChar) = "." And InStr(txtCost.Text, ".") > 0 Then
@@ -908,7 +908,7 @@ Partial Public Class frmDynaDimmer
     Private Sub txtDays_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
 
 
-        If Char.IsDigit(e.KeyChar) Or e.KeyChar = ChrW(8) Then
+        If Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back Then
             e.Handled = False
 
         Else
@@ -922,21 +922,21 @@ Partial Public Class frmDynaDimmer
 #Region "USB detection"
     Private Sub ComPortCompare()
 
-        Dim ComlColl As Integer
-        Dim ComlColl2 As Integer
+        Dim PortCount As Integer
+        Dim ListedPortCount As Integer
 
-        ComlColl = UBound(SerialPort.GetPortNames) + 1
-        ComlColl2 = cmbCompoort.Items.Count
+        PortCount = UBound(SerialPort.GetPortNames) + 1
+        ListedPortCount = cmbCompoort.Items.Count
 
 
         ' Only the port count is compared, so one port replaced by another with the same count
         ' leaves the list as it is.
-        If ComlColl <> ComlColl2 Then
+        If PortCount <> ListedPortCount Then
 
             Try
                 'Make sure comport is flushed
 
-                If ComlColl < ComlColl2 Then
+                If PortCount < ListedPortCount Then
                     ' The selection is kept when a port disappears, so it can be restored when the
                     ' count grows again.
                     cmbUsbtxt = cmbCompoort.Text
@@ -950,7 +950,7 @@ Partial Public Class frmDynaDimmer
 
                 Next
 
-                If ComlColl > ComlColl2 Then
+                If PortCount > ListedPortCount Then
                     cmbCompoort.Text = cmbUsbtxt
                 End If
 

@@ -3,7 +3,6 @@ Option Explicit On
 Imports System.ComponentModel
 Imports System.IO.Ports
 Imports System.Windows.Forms
-Imports Microsoft.Office.Interop
 Imports Microsoft.VisualBasic.Devices
 Imports System
 
@@ -265,7 +264,7 @@ Partial Public Class frmDynaDimmer
 
     Private Sub ofdSelectFile_FileOk(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ofdSelectFile.FileOk
 
-        Dim fs As New IO.StreamReader(ofdSelectFile.FileName), timev As String, b, min As Integer, MidNightCalc As Integer, i As Integer, position As Integer
+        Dim fs As New IO.StreamReader(ofdSelectFile.FileName), Record As String, LampCode, TimeStep As Integer, MidNightCalc As Integer, i As Integer, position As Integer
 
         ' Only names containing ".dta", matched case-sensitively, are read.
         If InStr(ofdSelectFile.FileName, ".dta", vbBinaryCompare) = 0 Then
@@ -276,19 +275,19 @@ Partial Public Class frmDynaDimmer
 
         ' Only the first line is used. A line of any length other than 56 characters is ignored
         ' without a message.
-        timev = fs.ReadLine()
-        ReadedDimRegime = timev
+        Record = fs.ReadLine()
+        ReadedDimRegime = Record
         fs.Close()
         ' Two leading spaces make the character offsets here match the 59-character serial
         ' read-back, which carries a two-character prefix. So the name is at 3-18, the levels at
         ' 20/27/34/41/48, the times at 23/30/37/44, the lamp type at 51 and the midnight index at
         ' 53.
-        timev = "  " & timev
-        If Len(timev) = 58 Then
+        Record = "  " & Record
+        If Len(Record) = 58 Then
 
             ' The stored midnight index is looked up in column 1 of MidNightOffset, and the combo
             ' shows column 2.
-            MidNightCalc = HexToInt(Mid(timev, 53, 2))
+            MidNightCalc = HexToInt(Mid(Record, 53, 2))
 
             For position = 1 To UBound(MidNightOffset, 1)
 
@@ -316,47 +315,47 @@ Partial Public Class frmDynaDimmer
             End If
 
 
-            b = HexToInt(Mid(timev, 51, 2))
+            LampCode = HexToInt(Mid(Record, 51, 2))
             ' Lamp type codes above 100 are treated as 1.
-            If b > 100 Then b = 1
-            trbNiveau1.Value = CalculateValue(b, HexToInt(Mid(timev, 20, 2)) \ 2)
-            trbNiveau2.Value = CalculateValue(b, HexToInt(Mid(timev, 27, 2)) \ 2)
-            trbNiveau3.Value = CalculateValue(b, HexToInt(Mid(timev, 34, 2)) \ 2)
-            trbNiveau4.Value = CalculateValue(b, HexToInt(Mid(timev, 41, 2)) \ 2)
-            trbNiveau5.Value = CalculateValue(b, HexToInt(Mid(timev, 48, 2)) \ 2)
+            If LampCode > 100 Then LampCode = 1
+            trbNiveau1.Value = CalculateValue(LampCode, HexToInt(Mid(Record, 20, 2)) \ 2)
+            trbNiveau2.Value = CalculateValue(LampCode, HexToInt(Mid(Record, 27, 2)) \ 2)
+            trbNiveau3.Value = CalculateValue(LampCode, HexToInt(Mid(Record, 34, 2)) \ 2)
+            trbNiveau4.Value = CalculateValue(LampCode, HexToInt(Mid(Record, 41, 2)) \ 2)
+            trbNiveau5.Value = CalculateValue(LampCode, HexToInt(Mid(Record, 48, 2)) \ 2)
             ' This inverts the encoding used when saving. Each slider step is 15 minutes, and step
-            ' 0 is shown as 15:00. For example, with O = 0 a stored hex value of 2048 gives (2048
-            ' - 2048 + 540) \ 15 = 36, which is shown as 00:00.
-            min = ((HexToInt(Mid(timev, 23, 3)) - 2048 + O + 540) \ 15)
+            ' 0 is shown as 15:00. For example, with no midnight offset a stored hex value of 2048
+            ' gives (2048 - 2048 + 540) \ 15 = 36, which is shown as 00:00.
+            TimeStep = ((HexToInt(Mid(Record, 23, 3)) - 2048 + MidnightOffsetMinutes + 540) \ 15)
             ' An out-of-range time resets the slider to 0, which is 15:00.
-            If min < trbTijd1.Minimum Or min > trbTijd1.Maximum Then
+            If TimeStep < trbTijd1.Minimum Or TimeStep > trbTijd1.Maximum Then
                 trbTijd1.Value = 0
             Else
-                trbTijd1.Value = min
+                trbTijd1.Value = TimeStep
             End If
-            min = ((HexToInt(Mid(timev, 30, 3)) - 2048 + O + 540) \ 15)
-            If min < trbTijd2.Minimum Or min > trbTijd2.Maximum Then
+            TimeStep = ((HexToInt(Mid(Record, 30, 3)) - 2048 + MidnightOffsetMinutes + 540) \ 15)
+            If TimeStep < trbTijd2.Minimum Or TimeStep > trbTijd2.Maximum Then
                 trbTijd2.Value = 0
             Else
-                trbTijd2.Value = min
+                trbTijd2.Value = TimeStep
             End If
-            min = ((HexToInt(Mid(timev, 37, 3)) - 2048 + O + 540) \ 15)
-            If min < trbTijd3.Minimum Or min > trbTijd3.Maximum Then
+            TimeStep = ((HexToInt(Mid(Record, 37, 3)) - 2048 + MidnightOffsetMinutes + 540) \ 15)
+            If TimeStep < trbTijd3.Minimum Or TimeStep > trbTijd3.Maximum Then
                 trbTijd3.Value = 0
             Else
-                trbTijd3.Value = min
+                trbTijd3.Value = TimeStep
             End If
-            min = ((HexToInt(Mid(timev, 44, 3)) - 2048 + O + 540) \ 15)
-            If min < trbTijd4.Minimum Or min > trbTijd4.Maximum Then
+            TimeStep = ((HexToInt(Mid(Record, 44, 3)) - 2048 + MidnightOffsetMinutes + 540) \ 15)
+            If TimeStep < trbTijd4.Minimum Or TimeStep > trbTijd4.Maximum Then
                 trbTijd4.Value = 0
             Else
-                trbTijd4.Value = min
+                trbTijd4.Value = TimeStep
             End If
-            txtDimregime.Text = Mid(timev, 3, 16)
+            txtDimregime.Text = Mid(Record, 3, 16)
 
             i = 1
             Do Until i > 101
-                If Data(i, 1) = b Then
+                If Data(i, 1) = LampCode Then
                     Exit Do
                 End If
                 i = i + 1
@@ -380,81 +379,81 @@ Partial Public Class frmDynaDimmer
             AdjustTrackBars()
             AdjustGrafiek()
 
-            Dim h, u As Integer
+            Dim Hh, Mm As Integer
 
             ' Slider value v is shown as hour v \ 4 + 15, wrapped past 24, with minutes (v Mod 4)
             ' * 15.
-            h = ((trbTijd1.Value \ 4) + 15)
-            If h >= 24 Then h = h - 24
-            u = (trbTijd1.Value Mod 4) * 15
+            Hh = ((trbTijd1.Value \ 4) + 15)
+            If Hh >= 24 Then Hh = Hh - 24
+            Mm = (trbTijd1.Value Mod 4) * 15
             ' Region 3 shows a 12-hour clock, and hour 0 is shown as 12 AM.
             If My.Settings.SelectedRegion = 3 Then
-                If h = 0 Then
-                    txtStopTijd1.Text = "12:" & Strings.Right("0" & CStr(u), 2) & " AM"
+                If Hh = 0 Then
+                    txtStopTijd1.Text = "12:" & Strings.Right("0" & CStr(Mm), 2) & " AM"
                 Else
-                    If h > 12 Then
-                        txtStopTijd1.Text = CStr(h - 12) & ":" & Strings.Right("0" & CStr(u), 2) & " PM"
+                    If Hh > 12 Then
+                        txtStopTijd1.Text = CStr(Hh - 12) & ":" & Strings.Right("0" & CStr(Mm), 2) & " PM"
                     Else
-                        txtStopTijd1.Text = CStr(h) & ":" & Strings.Right("0" & CStr(u), 2) & " AM"
+                        txtStopTijd1.Text = CStr(Hh) & ":" & Strings.Right("0" & CStr(Mm), 2) & " AM"
                     End If
                 End If
             Else
-                txtStopTijd1.Text = Strings.Right("0" & CStr(h), 2) & ":" & Strings.Right("0" & CStr(u), 2)
+                txtStopTijd1.Text = Strings.Right("0" & CStr(Hh), 2) & ":" & Strings.Right("0" & CStr(Mm), 2)
             End If
             ' Each stop time is also the start time of the next segment.
             txtStartTijd2.Text = txtStopTijd1.Text
 
-            h = ((trbTijd2.Value \ 4) + 15)
-            If h >= 24 Then h = h - 24
-            u = (trbTijd2.Value Mod 4) * 15
+            Hh = ((trbTijd2.Value \ 4) + 15)
+            If Hh >= 24 Then Hh = Hh - 24
+            Mm = (trbTijd2.Value Mod 4) * 15
             If My.Settings.SelectedRegion = 3 Then
-                If h = 0 Then
-                    txtStopTijd2.Text = "12:" & Strings.Right("0" & CStr(u), 2) & " AM"
+                If Hh = 0 Then
+                    txtStopTijd2.Text = "12:" & Strings.Right("0" & CStr(Mm), 2) & " AM"
                 Else
-                    If h > 12 Then
-                        txtStopTijd2.Text = CStr(h - 12) & ":" & Strings.Right("0" & CStr(u), 2) & " PM"
+                    If Hh > 12 Then
+                        txtStopTijd2.Text = CStr(Hh - 12) & ":" & Strings.Right("0" & CStr(Mm), 2) & " PM"
                     Else
-                        txtStopTijd2.Text = CStr(h) & ":" & Strings.Right("0" & CStr(u), 2) & " AM"
+                        txtStopTijd2.Text = CStr(Hh) & ":" & Strings.Right("0" & CStr(Mm), 2) & " AM"
                     End If
                 End If
             Else
-                txtStopTijd2.Text = Strings.Right("0" & CStr(h), 2) & ":" & Strings.Right("0" & CStr(u), 2)
+                txtStopTijd2.Text = Strings.Right("0" & CStr(Hh), 2) & ":" & Strings.Right("0" & CStr(Mm), 2)
             End If
             txtStartTijd3.Text = txtStopTijd2.Text
 
-            h = ((trbTijd3.Value \ 4) + 15)
-            If h >= 24 Then h = h - 24
-            u = (trbTijd3.Value Mod 4) * 15
+            Hh = ((trbTijd3.Value \ 4) + 15)
+            If Hh >= 24 Then Hh = Hh - 24
+            Mm = (trbTijd3.Value Mod 4) * 15
             If My.Settings.SelectedRegion = 3 Then
-                If h = 0 Then
-                    txtStopTijd3.Text = "12:" & Strings.Right("0" & CStr(u), 2) & " AM"
+                If Hh = 0 Then
+                    txtStopTijd3.Text = "12:" & Strings.Right("0" & CStr(Mm), 2) & " AM"
                 Else
-                    If h > 12 Then
-                        txtStopTijd3.Text = CStr(h - 12) & ":" & Strings.Right("0" & CStr(u), 2) & " PM"
+                    If Hh > 12 Then
+                        txtStopTijd3.Text = CStr(Hh - 12) & ":" & Strings.Right("0" & CStr(Mm), 2) & " PM"
                     Else
-                        txtStopTijd3.Text = CStr(h) & ":" & Strings.Right("0" & CStr(u), 2) & " AM"
+                        txtStopTijd3.Text = CStr(Hh) & ":" & Strings.Right("0" & CStr(Mm), 2) & " AM"
                     End If
                 End If
             Else
-                txtStopTijd3.Text = Strings.Right("0" & CStr(h), 2) & ":" & Strings.Right("0" & CStr(u), 2)
+                txtStopTijd3.Text = Strings.Right("0" & CStr(Hh), 2) & ":" & Strings.Right("0" & CStr(Mm), 2)
             End If
             txtStartTijd4.Text = txtStopTijd3.Text
 
-            h = ((trbTijd4.Value \ 4) + 15)
-            If h >= 24 Then h = h - 24
-            u = (trbTijd4.Value Mod 4) * 15
+            Hh = ((trbTijd4.Value \ 4) + 15)
+            If Hh >= 24 Then Hh = Hh - 24
+            Mm = (trbTijd4.Value Mod 4) * 15
             If My.Settings.SelectedRegion = 3 Then
-                If h = 0 Then
-                    txtStopTijd4.Text = "12:" & Strings.Right("0" & CStr(u), 2) & " AM"
+                If Hh = 0 Then
+                    txtStopTijd4.Text = "12:" & Strings.Right("0" & CStr(Mm), 2) & " AM"
                 Else
-                    If h > 12 Then
-                        txtStopTijd4.Text = CStr(h - 12) & ":" & Strings.Right("0" & CStr(u), 2) & " PM"
+                    If Hh > 12 Then
+                        txtStopTijd4.Text = CStr(Hh - 12) & ":" & Strings.Right("0" & CStr(Mm), 2) & " PM"
                     Else
-                        txtStopTijd4.Text = CStr(h) & ":" & Strings.Right("0" & CStr(u), 2) & " AM"
+                        txtStopTijd4.Text = CStr(Hh) & ":" & Strings.Right("0" & CStr(Mm), 2) & " AM"
                     End If
                 End If
             Else
-                txtStopTijd4.Text = Strings.Right("0" & CStr(h), 2) & ":" & Strings.Right("0" & CStr(u), 2)
+                txtStopTijd4.Text = Strings.Right("0" & CStr(Hh), 2) & ":" & Strings.Right("0" & CStr(Mm), 2)
             End If
             txtStartTijd5.Text = txtStopTijd4.Text
 
@@ -470,7 +469,6 @@ Partial Public Class frmDynaDimmer
         If cmbLampType.Text <> "" Then
 
             Dim h As Integer
-            Dim i As Integer
 
             h = 1
             Do Until h > 100
@@ -485,10 +483,7 @@ Partial Public Class frmDynaDimmer
                 Exit Function
             End If
 
-            i = h
-
-
-            GetLampTypeIndex = i
+            GetLampTypeIndex = h
 
         End If
 
@@ -506,7 +501,7 @@ Partial Public Class frmDynaDimmer
 
         Dim LampTypeIndex As Integer, Niveau1hex As Integer, Niveau2hex As Integer, Niveau3hex As Integer, Niveau4hex As Integer, Niveau5hex As Integer
         Dim Tijd1uHex As Integer, Tijd2uHex As Integer, Tijd3uHex As Integer, Tijd4uHex As Integer
-        Dim programhex As String, i As Integer, B2 As Integer, c As Char
+        Dim programhex As String, i As Integer, c As Char, FileName As String
 
 
         LampTypeIndex = GetLampTypeIndex()
@@ -519,16 +514,17 @@ Partial Public Class frmDynaDimmer
         Niveau4hex = Data(LampTypeIndex, 2 + CInt(txtPercentage4.Text) / 5) * 2
         Niveau5hex = Data(LampTypeIndex, 2 + CInt(txtPercentage5.Text) / 5) * 2
 
-        ' Times are stored as minutes biased by 2048 and shifted by O. Slider value 36 (00:00)
-        ' gives 2048 + 540 - 540 - O = 2048 - O. ConvertToHex3 writes it as three hex digits.
-        Tijd1uHex = 2048 + trbTijd1.Value * 15 - 540 - O
-        Tijd2uHex = 2048 + trbTijd2.Value * 15 - 540 - O
-        Tijd3uHex = 2048 + trbTijd3.Value * 15 - 540 - O
-        Tijd4uHex = 2048 + trbTijd4.Value * 15 - 540 - O
+        ' Times are stored as minutes biased by 2048 and shifted by the midnight offset. Slider
+        ' value 36 (00:00) gives 2048 + 540 - 540 - offset = 2048 - offset. ConvertToHex3 writes it
+        ' as three hex digits.
+        Tijd1uHex = 2048 + trbTijd1.Value * 15 - 540 - MidnightOffsetMinutes
+        Tijd2uHex = 2048 + trbTijd2.Value * 15 - 540 - MidnightOffsetMinutes
+        Tijd3uHex = 2048 + trbTijd3.Value * 15 - 540 - MidnightOffsetMinutes
+        Tijd4uHex = 2048 + trbTijd4.Value * 15 - 540 - MidnightOffsetMinutes
 
         ' Record layout: the name is padded or cut to 16 characters, then five 2-digit levels
-        ' alternate with four 3-digit times, followed by the lamp code, OIndex and FFFF. That is
-        ' 56 characters plus CR.
+        ' alternate with four 3-digit times, followed by the lamp code, the midnight offset index
+        ' and FFFF. That is 56 characters plus CR.
         programhex = Mid(txtDimregime.Text & "------------------", 1, 16) & "," & _
             ConvertToHex2(Niveau1hex) & "," & _
             ConvertToHex3(Tijd1uHex) & "," & _
@@ -540,18 +536,17 @@ Partial Public Class frmDynaDimmer
             ConvertToHex3(Tijd4uHex) & "," & _
             ConvertToHex2(Niveau5hex) & "," & _
             ConvertToHex2(Data(LampTypeIndex, 1)) & _
-            ConvertToHex2(OIndex) & _
+            ConvertToHex2(MidnightOffsetIndex) & _
             "FFFF" & vbCr
 
 
 
         ' File names keep spaces, digits and ASCII letters, and every other character becomes "-".
         ' For example, "Park/Lane 1" is saved as "Park-Lane 1.dta".
-        Name = ""
+        FileName = ""
         For i = 1 To 16
             c = Mid(programhex, i, 1)
-            B2 = Asc(c)
-            Select Case B2
+            Select Case Asc(c)
                 Case 32
                 Case 48 To 57
                 Case 65 To 90
@@ -559,12 +554,12 @@ Partial Public Class frmDynaDimmer
                 Case Else
                     c = "-"
             End Select
-            Name = Name & c
+            FileName = FileName & c
         Next
 
         ' Mid to 66 characters keeps the whole 57-character record including its CR. An existing
         ' file of the same name is overwritten.
-        FileIO.FileSystem.WriteAllText("C:\DynadimmerDimmingShapes\" & Name & ".dta", Mid(programhex, 1, 66) & vbCrLf, False)
+        FileIO.FileSystem.WriteAllText("C:\DynadimmerDimmingShapes\" & FileName & ".dta", Mid(programhex, 1, 66) & vbCrLf, False)
 
     End Sub
 

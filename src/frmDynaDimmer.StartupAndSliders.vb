@@ -29,9 +29,9 @@ Partial Public Class frmDynaDimmer
         AdjustTitleText("")
 
         Dim DataFileLines As String
-        Dim EmergencyOut, Comma As Integer
+        Dim Column, Comma As Integer
 
-        Dim Comparitor As Double
+        Dim Checksum As Double
 
         'Manually test if the form is too great to fit the screen, and reduce size if needed
 
@@ -101,7 +101,7 @@ Partial Public Class frmDynaDimmer
 
         'End of corrections per language <<--- 
 
-        O = 38
+        MidnightOffsetMinutes = 38
 
         AdjustGrafiek()
 
@@ -140,7 +140,7 @@ Partial Public Class frmDynaDimmer
         DataFileLines = InputFile.ReadLine
         Dim x As Integer = 1
 
-        Comparitor = 0
+        Checksum = 0
         Dim ChainEndLine = ""
 
         Do Until DataFileLines Is Nothing
@@ -148,23 +148,23 @@ Partial Public Class frmDynaDimmer
             ' Each line adds its own length, then each character code times its 1-based position.
             ' The line is still untrimmed here, so spaces count. Example: "AB" adds 2 + 65*1 +
             ' 66*2 = 199.
-            Comparitor = Comparitor + Len(DataFileLines)
+            Checksum = Checksum + Len(DataFileLines)
 
             For i As Integer = 1 To Len(DataFileLines)
                 ' Asc gives the code in the system ANSI code page, which matches the Default
                 ' encoding the file is read with.
-                Comparitor = Comparitor + Asc(Mid(DataFileLines, i, 1)) * i
+                Checksum = Checksum + Asc(Mid(DataFileLines, i, 1)) * i
                 ' Whenever the running sum passes 1000000000 it is reduced by that amount. The
                 ' stored total in the file must be built by the same rule.
-                If Comparitor > 1000000000 Then
-                    Comparitor = Comparitor - 1000000000
+                If Checksum > 1000000000 Then
+                    Checksum = Checksum - 1000000000
                 End If
             Next
 
             ' Trimming comes after the checksum, so leading and trailing spaces are counted but
             ' not stored.
             DataFileLines = DataFileLines.Trim()
-            EmergencyOut = 1
+            Column = 1
 
             Comma = InStr(1, DataFileLines, ",")
 
@@ -172,15 +172,15 @@ Partial Public Class frmDynaDimmer
             ' later columns. A row with more than 45 fields, or a file with more than 201 rows,
             ' runs past the bounds of Data.
             While Comma <> 0
-                Data(x, EmergencyOut) = Mid(DataFileLines, 1, Comma - 1)
-                EmergencyOut = EmergencyOut + 1
+                Data(x, Column) = Mid(DataFileLines, 1, Comma - 1)
+                Column = Column + 1
                 ' At most 999 characters of the remainder are kept at each step, and the last
                 ' field is cut to 99.
                 DataFileLines = Mid(DataFileLines, Comma + 1, 999)
 
                 Comma = InStr(1, DataFileLines, ",")
             End While
-            Data(x, EmergencyOut) = Mid(DataFileLines, 1, 99)
+            Data(x, Column) = Mid(DataFileLines, 1, 99)
             ' Only rows that reach column 42 are offered as lamp types, shown by their column 2
             ' name.
             If (Data(x, 42) <> Nothing) Then cmbLampType.Items.Add(Data(x, 2))
@@ -207,7 +207,7 @@ Partial Public Class frmDynaDimmer
         If (Len(ChainEndLine) > 0) Then
             ' Only the first 14 characters of the checksum line are read as a number and compared
             ' with the computed sum.
-            If (CDbl(Mid(ChainEndLine, 1, 14)) <> Comparitor) Then
+            If (CDbl(Mid(ChainEndLine, 1, 14)) <> Checksum) Then
                 MsgBox("Data file error, application stopped.")
                 End
             End If
@@ -220,7 +220,7 @@ Partial Public Class frmDynaDimmer
 
         '-->> Open language file
 
-        Comparitor = 0
+        Checksum = 0
         ChainEndLine = ""
 
         If (My.Settings.SelectedRegion = 0) Then
@@ -238,30 +238,30 @@ Partial Public Class frmDynaDimmer
 
         Do Until DataFileLines Is Nothing
 
-            Comparitor = Comparitor + Len(DataFileLines)
+            Checksum = Checksum + Len(DataFileLines)
 
             For i As Integer = 1 To Len(DataFileLines)
-                Comparitor = Comparitor + Asc(Mid(DataFileLines, i, 1)) * i
-                If Comparitor > 1000000000 Then
-                    Comparitor = Comparitor - 1000000000
+                Checksum = Checksum + Asc(Mid(DataFileLines, i, 1)) * i
+                If Checksum > 1000000000 Then
+                    Checksum = Checksum - 1000000000
                 End If
             Next
 
             DataFileLines = DataFileLines.Trim()
-            EmergencyOut = 1
+            Column = 1
 
             Comma = InStr(1, DataFileLines, ",")
 
             While Comma <> 0
-                Language(x, EmergencyOut) = Mid(DataFileLines, 1, Comma - 1)
-                EmergencyOut = EmergencyOut + 1
+                Language(x, Column) = Mid(DataFileLines, 1, Comma - 1)
+                Column = Column + 1
                 ' Language rows keep up to 9999 characters after each field and are limited to 100
                 ' rows and 100 columns.
                 DataFileLines = Mid(DataFileLines, Comma + 1, 9999)
 
                 Comma = InStr(1, DataFileLines, ",")
             End While
-            Language(x, EmergencyOut) = Mid(DataFileLines, 1, 99)
+            Language(x, Column) = Mid(DataFileLines, 1, 99)
 
             ' Every language row goes into both language boxes in file order, so a list position
             ' is the row number minus one.
@@ -281,7 +281,7 @@ Partial Public Class frmDynaDimmer
         InputFile.Close()
 
         If (Len(ChainEndLine) > 0) Then
-            If (CDbl(Mid(ChainEndLine, 1, 14)) <> Comparitor) Then
+            If (CDbl(Mid(ChainEndLine, 1, 14)) <> Checksum) Then
                 MsgBox("Language file error, application stopped.")
                 End
             End If
@@ -294,7 +294,7 @@ Partial Public Class frmDynaDimmer
 
         '-->> Open Offset file
 
-        Comparitor = 0
+        Checksum = 0
         ChainEndLine = ""
 
         If (My.Settings.SelectedRegion = 0) Then
@@ -312,29 +312,29 @@ Partial Public Class frmDynaDimmer
 
         Do Until DataFileLines Is Nothing
 
-            Comparitor = Comparitor + Len(DataFileLines)
+            Checksum = Checksum + Len(DataFileLines)
 
             For i As Integer = 1 To Len(DataFileLines)
-                Comparitor = Comparitor + Asc(Mid(DataFileLines, i, 1)) * i
-                If Comparitor > 1000000000 Then
-                    Comparitor = Comparitor - 1000000000
+                Checksum = Checksum + Asc(Mid(DataFileLines, i, 1)) * i
+                If Checksum > 1000000000 Then
+                    Checksum = Checksum - 1000000000
                 End If
             Next
 
             DataFileLines = DataFileLines.Trim()
-            EmergencyOut = 1
+            Column = 1
 
             Comma = InStr(1, DataFileLines, ",")
 
             While Comma <> 0
-                MidNightOffset(x, EmergencyOut) = Mid(DataFileLines, 1, Comma - 1)
-                EmergencyOut = EmergencyOut + 1
+                MidNightOffset(x, Column) = Mid(DataFileLines, 1, Comma - 1)
+                Column = Column + 1
                 DataFileLines = Mid(DataFileLines, Comma + 1, 9999)
 
                 Comma = InStr(1, DataFileLines, ",")
             End While
 
-            MidNightOffset(x, EmergencyOut) = Mid(DataFileLines, 1, 99)
+            MidNightOffset(x, Column) = Mid(DataFileLines, 1, 99)
 
             cmbMidnightOffset.Items.Add(MidNightOffset(x, 2))
 
@@ -353,7 +353,7 @@ Partial Public Class frmDynaDimmer
         InputFile.Close()
 
         If (Len(ChainEndLine) > 0) Then
-            If (CDbl(Mid(ChainEndLine, 1, 14)) <> Comparitor) Then
+            If (CDbl(Mid(ChainEndLine, 1, 14)) <> Checksum) Then
                 MsgBox("Offset file error, application stopped.")
                 End
             End If
@@ -580,7 +580,7 @@ Partial Public Class frmDynaDimmer
         ' An empty argument restores TitleString. Any other text is shown in parentheses after the
         ' fixed title.
         If SomeExtraText <> "" Then
-            Me.Text = "Dynadimmer programmer V2.4.0   (" & SomeExtraText & ")"
+            Me.Text = TitleString & "   (" & SomeExtraText & ")"
         Else
             Me.Text = TitleString
         End If
@@ -591,19 +591,18 @@ Partial Public Class frmDynaDimmer
 
     Private Sub EnableProgrammButtons()
 
-        ' Enabled is Boolean, so 1 converts to True and 0 to False.
-        cmdProgrammeerA.Enabled = 1
-        cmdProgrammeerB.Enabled = 1
-        cmdProgrammeerC.Enabled = 1
+        cmdProgrammeerA.Enabled = True
+        cmdProgrammeerB.Enabled = True
+        cmdProgrammeerC.Enabled = True
     End Sub
 
     '-->> DISABLE PROGRAMMER BUTTONS
 
     Private Sub DisableProgrammButtons()
 
-        cmdProgrammeerA.Enabled = 0
-        cmdProgrammeerB.Enabled = 0
-        cmdProgrammeerC.Enabled = 0
+        cmdProgrammeerA.Enabled = False
+        cmdProgrammeerB.Enabled = False
+        cmdProgrammeerC.Enabled = False
 
     End Sub
 
@@ -619,10 +618,7 @@ Partial Public Class frmDynaDimmer
     Private Sub pnlOmtrek_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlOmtrek.Resize
         AdjustForm()
     End Sub
-    ''' <summary>
-    ''' Returns a slider value, not a percentage.
-    ''' </summary>
-    Private Function GetMinimumDimLevelPercentage(ByVal NewValue As Integer)
+    Private Function LimitToMinimumDimLevel(ByVal NewValue As Integer)
 
         ' Each slider step is 5 %. A value at or below the minimum percentage is raised to minimum
         ' \ 5. With a 10 % minimum, 1 (5 %) becomes 2 (10 %), while 3 (15 %) is kept.
@@ -634,7 +630,7 @@ Partial Public Class frmDynaDimmer
     End Function
     Private Sub trbNiveau1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trbNiveau1.Scroll
 
-        trbNiveau1.Value = GetMinimumDimLevelPercentage(trbNiveau1.Value)
+        trbNiveau1.Value = LimitToMinimumDimLevel(trbNiveau1.Value)
         txtPercentage1.Text = trbNiveau1.Value * 5
         AdjustGrafiek()
 
@@ -642,7 +638,7 @@ Partial Public Class frmDynaDimmer
 
     Private Sub trbNiveau2_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trbNiveau2.Scroll
 
-        trbNiveau2.Value = GetMinimumDimLevelPercentage(trbNiveau2.Value)
+        trbNiveau2.Value = LimitToMinimumDimLevel(trbNiveau2.Value)
         txtPercentage2.Text = trbNiveau2.Value * 5
         AdjustGrafiek()
 
@@ -650,7 +646,7 @@ Partial Public Class frmDynaDimmer
 
     Private Sub trbNiveau3_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trbNiveau3.Scroll
 
-        trbNiveau3.Value = GetMinimumDimLevelPercentage(trbNiveau3.Value)
+        trbNiveau3.Value = LimitToMinimumDimLevel(trbNiveau3.Value)
         txtPercentage3.Text = trbNiveau3.Value * 5
         AdjustGrafiek()
 
@@ -658,7 +654,7 @@ Partial Public Class frmDynaDimmer
 
     Private Sub trbNiveau4_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trbNiveau4.Scroll
 
-        trbNiveau4.Value = GetMinimumDimLevelPercentage(trbNiveau4.Value)
+        trbNiveau4.Value = LimitToMinimumDimLevel(trbNiveau4.Value)
         txtPercentage4.Text = trbNiveau4.Value * 5
         AdjustGrafiek()
 
@@ -666,7 +662,7 @@ Partial Public Class frmDynaDimmer
 
     Private Sub trbNiveau5_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trbNiveau5.Scroll
 
-        trbNiveau5.Value = GetMinimumDimLevelPercentage(trbNiveau5.Value)
+        trbNiveau5.Value = LimitToMinimumDimLevel(trbNiveau5.Value)
         txtPercentage5.Text = trbNiveau5.Value * 5
         AdjustGrafiek()
 
