@@ -1,4 +1,4 @@
-''' <summary>J8 to J14: the RS232 programmer and the USB unit, through the device stand-in.</summary>
+''' <summary>The RS232 programmer and the USB unit, through the device stand-in.</summary>
 Public Class DeviceTests
     Implements IDisposable
 

@@ -1,4 +1,4 @@
-''' <summary>J15: Print draws one page with the title, the schedule, the saving and the graph.</summary>
+''' <summary>Print draws one page with the title, the schedule, the saving and the graph.</summary>
 Public Class PrintTests
 
     Private Shared Function IsLit(ByVal Pixel As Color) As Boolean

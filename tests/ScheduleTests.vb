@@ -1,4 +1,4 @@
-''' <summary>J3 to J7 and J16: the main screen's jobs that need no device.</summary>
+''' <summary>The main screen's jobs that need no device.</summary>
 Public Class ScheduleTests
     Implements IDisposable
 

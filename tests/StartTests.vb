@@ -1,6 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>J1 and J2: the start screen and the main screen in the chosen region and language.</summary>
+''' <summary>The start screen and the main screen in the chosen region and language.</summary>
 Public Class StartTests
 
     Private Shared ReadOnly Settings As Global.DynaDimmer.My.MySettings = Global.DynaDimmer.My.MySettings.Default
